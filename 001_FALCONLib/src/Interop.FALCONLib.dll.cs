@@ -1,0 +1,237 @@
+/*
+ * Lets .NET code call the COM control's Open and AboutBox methods and subscribe to its four
+ * callbacks. On the first add, the event provider asks the control's connection point container
+ * for a connection point. Each handler then gets a new sink helper, which is advised and kept in a
+ * list with its cookie. The control calls every advised sink by dispatch id, and each sink
+ * forwards the call only to the one delegate it holds. Removing a handler unadvises its sink, and
+ * removing the last one releases the connection point; every add and remove locks the provider so
+ * the list, connection point and cookies change together.
+ */
+namespace FALCONLib{[System.Runtime.InteropServices.TypeLibType((System.Int16)16)][System.Runtime.InteropServices.ClassInterface((System.Int16)0)]
+public sealed class _DFalconEvents_SinkHelper : FALCONLib._DFalconEvents
+{public void UpdateText(string eventText){if((((object)m_UpdateTextDelegate)!=null)){m_UpdateTextDelegate((string)eventText);
+}
+}public void UpdateGraphics(string strSection,string strUnit,string strLetter,short iFlags){if((((object)m_UpdateGraphicsDelegate)!=null)){m_UpdateGraphicsDelegate((string)strSection,(string)strUnit,(string)strLetter,(short)iFlags);
+}
+}public void UpdateTime(string strTime){if((((object)m_UpdateTimeDelegate)!=null)){m_UpdateTimeDelegate((string)strTime);
+}
+}public void UpdateGraphicsXT(short iFlags,string strUnitId){if((((object)m_UpdateGraphicsXTDelegate)!=null)){m_UpdateGraphicsXTDelegate((short)iFlags,(string)strUnitId);
+}
+}internal _DFalconEvents_SinkHelper() : base(){m_dwCookie=(int)0;m_UpdateTextDelegate=null;m_UpdateGraphicsDelegate=null;m_UpdateTimeDelegate=null;m_UpdateGraphicsXTDelegate=null;}public _DFalconEvents_UpdateTextEventHandler m_UpdateTextDelegate;
+/// <summary>
+/// Each add method fills just one of these four fields on a fresh helper, and the constructor
+/// leaves the others null, so the helper's callback methods skip them. Example: one UpdateText
+/// handler and one UpdateTime handler make two advised sinks; an UpdateTime callback reaches both,
+/// but only the second sink calls a handler.
+/// </summary>
+public _DFalconEvents_UpdateGraphicsEventHandler m_UpdateGraphicsDelegate;
+public _DFalconEvents_UpdateTimeEventHandler m_UpdateTimeDelegate;
+public _DFalconEvents_UpdateGraphicsXTEventHandler m_UpdateGraphicsXTDelegate;
+/// <summary>
+/// The cookie that Advise returned for this sink; the remove methods pass it to Unadvise, so it
+/// must stay with the sink until the sink is unadvised.
+/// </summary>
+public System.Int32 m_dwCookie;
+}
+/// <summary>
+/// Dispatch interface the control calls back on; calls arrive by the DispId on each method, not by
+/// name or declaration order, so the ids must keep matching the control's.
+/// </summary>
+[System.Runtime.InteropServices.ComImport][System.Runtime.InteropServices.TypeLibType((System.Int16)4096)][System.Runtime.InteropServices.InterfaceType((System.Int16)2)][System.Runtime.InteropServices.Guid("D1106426-A999-11D2-862A-00AA00A19667")]
+public interface _DFalconEvents
+{[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)3)]
+void UpdateTime([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strTime);
+/// <summary>
+/// Section, unit and letter arrive as BSTR strings and the 16-bit flags value is passed on
+/// unchanged.
+/// </summary>
+[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)2)]
+void UpdateGraphics([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strSection,[System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strUnit,[System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strLetter,System.Int16 iFlags);
+[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)1)]
+void UpdateText([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string eventText);
+[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)4)]
+void UpdateGraphicsXT(System.Int16 iFlags,[System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strUnitId);
+}
+/// <summary>
+/// Each delegate has the same parameters as its interface method, so the sink helper passes the
+/// arguments straight through; ComVisible false keeps these delegates out of the COM view.
+/// </summary>
+[System.Runtime.InteropServices.ComVisible((System.Boolean)false)]
+public delegate void _DFalconEvents_UpdateGraphicsEventHandler([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strSection,[System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strUnit,[System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strLetter,System.Int16 iFlags);
+[System.Runtime.InteropServices.ComVisible((System.Boolean)false)]
+public delegate void _DFalconEvents_UpdateTimeEventHandler([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strTime);
+[System.Runtime.InteropServices.ComVisible((System.Boolean)false)]
+public delegate void _DFalconEvents_UpdateGraphicsXTEventHandler(System.Int16 iFlags,[System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strUnitId);
+/// <summary>
+/// The runtime dispatches the extern methods of this ComImport class to the COM object;
+/// ComSourceInterfaces names the interface the control raises events on, and the double null ends
+/// the attribute's list.
+/// </summary>
+[System.Runtime.InteropServices.ComImport][System.Runtime.InteropServices.Guid("D1106427-A999-11D2-862A-00AA00A19667")]
+[System.Runtime.InteropServices.TypeLibType((System.Int16)34)]
+[System.Runtime.InteropServices.ComSourceInterfaces("FALCONLib._DFalconEvents\0\0")]
+[System.Runtime.InteropServices.ClassInterface((System.Int16)0)]
+public class FalconClass : FALCONLib._DFalcon, FALCONLib.Falcon, FALCONLib._DFalconEvents_Event
+{[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)3)]
+public virtual extern System.Int16 Open();
+/// <summary>
+/// AboutBox takes no arguments and returns nothing; its negative DispId lies outside the 1 to 4
+/// range used by the callbacks and must match the control's id.
+/// </summary>
+[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)(-552))]
+public virtual extern void AboutBox();
+}
+/// <summary>
+/// Dispatch interface with the same two methods and ids as FalconClass, so calls through either one
+/// reach the same dispatch ids.
+/// </summary>
+[System.Runtime.InteropServices.ComImport][System.Runtime.InteropServices.TypeLibType((System.Int16)4112)][System.Runtime.InteropServices.InterfaceType((System.Int16)2)]
+[System.Runtime.InteropServices.Guid("D1106425-A999-11D2-862A-00AA00A19667")]
+public interface _DFalcon
+{[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)3)]
+System.Int16 Open();
+[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)(-552))]
+void AboutBox();
+}
+[System.Runtime.InteropServices.ComVisible((System.Boolean)false)]
+public delegate void _DFalconEvents_UpdateTextEventHandler([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string eventText);
+sealed partial class _DFalconEvents_EventProvider : FALCONLib._DFalconEvents_Event, System.IDisposable
+{private void Init(){System.Runtime.InteropServices.ComTypes.IConnectionPoint tmp=default(System.Runtime.InteropServices.ComTypes.IConnectionPoint);System.Guid remarg=default(System.Guid);remarg=new System.Guid(new byte[]{(byte)38,(byte)100,(byte)16,(byte)209,(byte)153,(byte)169,(byte)210,(byte)17,(byte)134,(byte)42,(byte)0,(byte)170,(byte)0,(byte)161,(byte)150,(byte)103});m_ConnectionPointContainer.FindConnectionPoint(ref remarg,out tmp);m_ConnectionPoint=(System.Runtime.InteropServices.ComTypes.IConnectionPoint)tmp;m_aEventSinkHelpers=new System.Collections.ArrayList();}public void add_UpdateText(FALCONLib._DFalconEvents_UpdateTextEventHandler h){System.Threading.Monitor.Enter(this);
+// Init runs only when no connection point is held, either on the first add or after the last
+// handler was removed and both the connection point and the list were set to null. It looks up the
+// connection point by the fixed event interface id and creates an empty sink list; if the lookup
+// throws, finally still releases the lock.
+try{if((m_ConnectionPoint==null))
+{Init();}
+// Advise runs before the delegate is stored and the sink is listed, so a failed Advise adds
+// nothing to the list. Adding the same handler twice advises two separate sinks.
+FALCONLib._DFalconEvents_SinkHelper s=new FALCONLib._DFalconEvents_SinkHelper();System.Int32 cookie=(int)0;m_ConnectionPoint.Advise(s,out cookie);s.m_dwCookie=cookie;s.m_UpdateTextDelegate=h;m_aEventSinkHelpers.Add(s);}finally{System.Threading.Monitor.Exit(this);
+}
+}
+/// <summary>
+/// Removes at most one sink per call, the first whose UpdateText delegate equals h (same method and
+/// target), so a handler added twice needs two removes; a handler that was never added changes
+/// nothing.
+/// </summary>
+public void remove_UpdateText(FALCONLib._DFalconEvents_UpdateTextEventHandler h){System.Threading.Monitor.Enter(this);
+// A null list means nothing has been added since the last release, so there is nothing to
+// unadvise.
+try{if((m_aEventSinkHelpers==null))
+{return ;}
+// index holds the count before removal, so it is 1 only when the last sink is being removed.
+// Example: after two adds the count is 2, and removing one leaves the connection open; removing
+// the other sees 1, releases the connection point and drops the list.
+System.Int32 index=m_aEventSinkHelpers.Count;for(System.Int32 i=(int)0;(i<index);i++)
+{FALCONLib._DFalconEvents_SinkHelper s=(FALCONLib._DFalconEvents_SinkHelper)m_aEventSinkHelpers[i];if(((((object)s.m_UpdateTextDelegate)!=null)&&Equals(s.m_UpdateTextDelegate,h)))
+{m_aEventSinkHelpers.RemoveAt(i);m_ConnectionPoint.Unadvise(s.m_dwCookie);if((index==1))
+{System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);m_ConnectionPoint=(System.Runtime.InteropServices.ComTypes.IConnectionPoint)null;m_aEventSinkHelpers=null;}
+// The break is required: after RemoveAt the list is shorter or null, so the loop must not go on
+// with the old count.
+break;}
+}
+}
+finally{System.Threading.Monitor.Exit(this);
+}
+}
+/// <summary>
+/// Works the same way as add_UpdateText, filling only the UpdateGraphics delegate on its new sink.
+/// </summary>
+public void add_UpdateGraphics(FALCONLib._DFalconEvents_UpdateGraphicsEventHandler h){System.Threading.Monitor.Enter(this);
+try{if((m_ConnectionPoint==null))
+{Init();}
+FALCONLib._DFalconEvents_SinkHelper s=new FALCONLib._DFalconEvents_SinkHelper();System.Int32 cookie=(int)0;m_ConnectionPoint.Advise(s,out cookie);s.m_dwCookie=cookie;s.m_UpdateGraphicsDelegate=h;m_aEventSinkHelpers.Add(s);}finally{System.Threading.Monitor.Exit(this);
+}
+}
+/// <summary>
+/// Same rules as remove_UpdateText: it matches only sinks whose UpdateGraphics delegate equals h
+/// and removes the first one.
+/// </summary>
+public void remove_UpdateGraphics(FALCONLib._DFalconEvents_UpdateGraphicsEventHandler h){System.Threading.Monitor.Enter(this);
+try{if((m_aEventSinkHelpers==null))
+{return ;}
+System.Int32 index=m_aEventSinkHelpers.Count;for(System.Int32 i=(int)0;(i<index);i++)
+{FALCONLib._DFalconEvents_SinkHelper s=(FALCONLib._DFalconEvents_SinkHelper)m_aEventSinkHelpers[i];if(((((object)s.m_UpdateGraphicsDelegate)!=null)&&Equals(s.m_UpdateGraphicsDelegate,h)))
+{m_aEventSinkHelpers.RemoveAt(i);m_ConnectionPoint.Unadvise(s.m_dwCookie);if((index==1))
+{System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);m_ConnectionPoint=(System.Runtime.InteropServices.ComTypes.IConnectionPoint)null;m_aEventSinkHelpers=null;}
+break;}
+}
+}
+finally{System.Threading.Monitor.Exit(this);
+}
+}
+/// <summary>
+/// Works the same way as add_UpdateText, filling only the UpdateTime delegate on its new sink.
+/// </summary>
+public void add_UpdateTime(FALCONLib._DFalconEvents_UpdateTimeEventHandler h){System.Threading.Monitor.Enter(this);
+try{if((m_ConnectionPoint==null))
+{Init();}
+FALCONLib._DFalconEvents_SinkHelper s=new FALCONLib._DFalconEvents_SinkHelper();System.Int32 cookie=(int)0;m_ConnectionPoint.Advise(s,out cookie);s.m_dwCookie=cookie;s.m_UpdateTimeDelegate=h;m_aEventSinkHelpers.Add(s);}finally{System.Threading.Monitor.Exit(this);
+}
+}
+/// <summary>
+/// Matches only sinks whose UpdateTime delegate equals h; removing the last sink releases the
+/// connection point.
+/// </summary>
+public void remove_UpdateTime(FALCONLib._DFalconEvents_UpdateTimeEventHandler h){System.Threading.Monitor.Enter(this);
+try{if((m_aEventSinkHelpers==null))
+{return ;}
+System.Int32 index=m_aEventSinkHelpers.Count;for(System.Int32 i=(int)0;(i<index);i++)
+{FALCONLib._DFalconEvents_SinkHelper s=(FALCONLib._DFalconEvents_SinkHelper)m_aEventSinkHelpers[i];if(((((object)s.m_UpdateTimeDelegate)!=null)&&Equals(s.m_UpdateTimeDelegate,h)))
+{m_aEventSinkHelpers.RemoveAt(i);m_ConnectionPoint.Unadvise(s.m_dwCookie);if((index==1))
+{System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);m_ConnectionPoint=(System.Runtime.InteropServices.ComTypes.IConnectionPoint)null;m_aEventSinkHelpers=null;}
+break;}
+}
+}
+finally{System.Threading.Monitor.Exit(this);
+}
+}
+/// <summary>
+/// Works the same way as add_UpdateText, filling only the UpdateGraphicsXT delegate on its new
+/// sink.
+/// </summary>
+public void add_UpdateGraphicsXT(FALCONLib._DFalconEvents_UpdateGraphicsXTEventHandler h){System.Threading.Monitor.Enter(this);
+try{if((m_ConnectionPoint==null))
+{Init();}
+FALCONLib._DFalconEvents_SinkHelper s=new FALCONLib._DFalconEvents_SinkHelper();System.Int32 cookie=(int)0;m_ConnectionPoint.Advise(s,out cookie);s.m_dwCookie=cookie;s.m_UpdateGraphicsXTDelegate=h;m_aEventSinkHelpers.Add(s);}finally{System.Threading.Monitor.Exit(this);
+}
+}
+/// <summary>
+/// Matches only sinks whose UpdateGraphicsXT delegate equals h; the other three delegate kinds on
+/// other sinks are left alone.
+/// </summary>
+public void remove_UpdateGraphicsXT(FALCONLib._DFalconEvents_UpdateGraphicsXTEventHandler h){System.Threading.Monitor.Enter(this);
+try{if((m_aEventSinkHelpers==null))
+{return ;}
+System.Int32 index=m_aEventSinkHelpers.Count;for(System.Int32 i=(int)0;(i<index);i++)
+{FALCONLib._DFalconEvents_SinkHelper s=(FALCONLib._DFalconEvents_SinkHelper)m_aEventSinkHelpers[i];if(((((object)s.m_UpdateGraphicsXTDelegate)!=null)&&Equals(s.m_UpdateGraphicsXTDelegate,h)))
+{m_aEventSinkHelpers.RemoveAt(i);m_ConnectionPoint.Unadvise(s.m_dwCookie);if((index==1))
+{System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);m_ConnectionPoint=(System.Runtime.InteropServices.ComTypes.IConnectionPoint)null;m_aEventSinkHelpers=null;}
+break;}
+}
+}
+finally{System.Threading.Monitor.Exit(this);
+}
+}
+/// <summary>
+/// Only casts the given object to the container interface, which throws InvalidCastException if the
+/// object lacks it; no connection point is looked up until the first add.
+/// </summary>
+public _DFalconEvents_EventProvider(System.Object connectionPointContainer){m_ConnectionPointContainer=(System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)connectionPointContainer;}private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer;
+/// <summary>
+/// Advised sink helpers, one per added handler; null whenever m_ConnectionPoint is null.
+/// </summary>
+private System.Collections.ArrayList m_aEventSinkHelpers;
+/// <summary>
+/// Connection point for the event interface; when it is null, the next add must call Init first.
+/// </summary>
+private System.Runtime.InteropServices.ComTypes.IConnectionPoint m_ConnectionPoint;
+/// <summary>
+/// Calls Finalize and then suppresses finalization, so the garbage collector does not run that
+/// cleanup a second time.
+/// </summary>
+public void Dispose()
+{Finalize();
+System.GC.SuppressFinalize(this);
+}
+}
+}
