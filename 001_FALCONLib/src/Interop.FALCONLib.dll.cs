@@ -80,6 +80,10 @@ public virtual extern System.Int16 Open();
 /// </summary>
 [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)(-552))]
 public virtual extern void AboutBox();
+[System.Runtime.InteropServices.DispId((System.Int32)1)]
+public virtual extern string Port{[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][return:System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]get;[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][param:System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]set;}
+[System.Runtime.InteropServices.DispId((System.Int32)2)]
+public virtual extern System.Int16 Baud{[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]get;[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]set;}
 }
 /// <summary>
 /// Dispatch interface with the same two methods and ids as FalconClass, so calls through either one
@@ -92,7 +96,26 @@ public interface _DFalcon
 System.Int16 Open();
 [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)(-552))]
 void AboutBox();
+/// <summary>
+/// Name of the serial port the control opens, such as "Com2".
+/// </summary>
+[System.Runtime.InteropServices.DispId((System.Int32)1)]
+string Port{[return:System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]get;[param:System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]set;}
+[System.Runtime.InteropServices.DispId((System.Int32)2)]
+System.Int16 Baud{get;set;}
 }
+/// <summary>
+/// Coclass interface of the control: its dispatch interface together with its event interface.
+/// </summary>
+[System.Runtime.InteropServices.ComImport][System.Runtime.InteropServices.Guid("D1106425-A999-11D2-862A-00AA00A19667")][System.Runtime.InteropServices.CoClass(typeof(FALCONLib.FalconClass))]
+public interface Falcon : FALCONLib._DFalcon, FALCONLib._DFalconEvents_Event
+{}
+/// <summary>
+/// .NET view of the control's events; _DFalconEvents_EventProvider connects the handlers.
+/// </summary>
+[System.Runtime.InteropServices.ComEventInterface(typeof(FALCONLib._DFalconEvents),typeof(FALCONLib._DFalconEvents_EventProvider))][System.Runtime.InteropServices.ComVisible((System.Boolean)false)]
+public interface _DFalconEvents_Event
+{}
 [System.Runtime.InteropServices.ComVisible((System.Boolean)false)]
 public delegate void _DFalconEvents_UpdateTextEventHandler([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string eventText);
 sealed partial class _DFalconEvents_EventProvider : FALCONLib._DFalconEvents_Event, System.IDisposable
@@ -226,11 +249,11 @@ private System.Collections.ArrayList m_aEventSinkHelpers;
 /// </summary>
 private System.Runtime.InteropServices.ComTypes.IConnectionPoint m_ConnectionPoint;
 /// <summary>
-/// Calls Finalize and then suppresses finalization, so the garbage collector does not run that
+/// Calls Finalize through reflection and then suppresses finalization, so the garbage collector does not run that
 /// cleanup a second time.
 /// </summary>
 public void Dispose()
-{Finalize();
+{typeof(object).GetMethod("Finalize",System.Reflection.BindingFlags.NonPublic|System.Reflection.BindingFlags.Instance).Invoke(this,null);
 System.GC.SuppressFinalize(this);
 }
 }

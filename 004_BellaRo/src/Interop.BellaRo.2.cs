@@ -71,7 +71,88 @@ namespace BellaRo
         /// Loading reports through its short result in the same way as Save.
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig), DispId(0x27)]
-        public virtual extern short Load([In, MarshalAs(UnmanagedType.BStr)] string strFileName);
+        public virtual extern short Load([In, MarshalAs(UnmanagedType.BStr)] string strFileName);        [DispId(29)]
+        public virtual extern string Version { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(5)]
+        public virtual extern short PageWidth { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(6)]
+        public virtual extern short PageHeight { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(7)]
+        public virtual extern double ZoomLevel { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(30)]
+        public virtual extern PrireBexs PrireBexs { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(31)]
+        public virtual extern SelPrireBexs SelPrireBexs { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(32)]
+        public virtual extern Panning Panning { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(8)]
+        public virtual extern string FileName { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(-501)]
+        public virtual extern uint BackColor { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(-513)]
+        public virtual extern uint ForeColor { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(9)]
+        public virtual extern TOOL_STATE DrawShape { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(10)]
+        public virtual extern short PageOffsetX { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(11)]
+        public virtual extern short PageOffsetY { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(33)]
+        public virtual extern bool IsDirty { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(12)]
+        public virtual extern string DrawingName { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(13)]
+        public virtual extern short SnapSize { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(14)]
+        public virtual extern short GridSize { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(15)]
+        public virtual extern bool Grid { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(16)]
+        public virtual extern bool Border { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(17)]
+        public virtual extern int FontAutoScaleMax { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(18)]
+        public virtual extern bool Active { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(19)]
+        public virtual extern bool EnablePan { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(20)]
+        public virtual extern bool Snap { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(21)]
+        public virtual extern bool SmoothDraw { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(22)]
+        public virtual extern int BlinkInterval { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(-512)]
+        public virtual extern stdole.StdFont Font { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(23)]
+        public virtual extern uint GridColor { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(1)]
+        public virtual extern uint DefaultLineColor { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(2)]
+        public virtual extern uint DefaultFillColor { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(3)]
+        public virtual extern uint DefaultTextColor { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(34)]
+        public virtual extern short ViewLeft { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(35)]
+        public virtual extern short ViewTop { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(36)]
+        public virtual extern short ViewWidth { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(37)]
+        public virtual extern short ViewHeight { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(24)]
+        public virtual extern string ExecutablePath { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(38)]
+        public virtual extern stdole.StdFont DefaultFont { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(25)]
+        public virtual extern bool HandlesEnabled { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(26)]
+        public virtual extern bool RubberBandingEnabled { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(27)]
+        public virtual extern bool MenuEnabled { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(28)]
+        public virtual extern bool HoverEnabled { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(4)]
+        public virtual extern bool LeftClickPan { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
     }
 
     /// <summary>
@@ -91,6 +172,28 @@ namespace BellaRo
         /// </summary>
         [DispId(0x1f), MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig)]
         public virtual extern void MoveSize(short Left, short Top, short Width, short Height);
+        [DispId(1)]
+        public virtual extern string Name { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(2)]
+        public virtual extern uint FillColor { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(3)]
+        public virtual extern uint LineColor { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(4)]
+        public virtual extern short LineWidth { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(5)]
+        public virtual extern bool ShowText { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(6)]
+        public virtual extern bool ShowFill { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(7)]
+        public virtual extern bool Blink { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(8)]
+        public virtual extern uint BlinkColor { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(9)]
+        public virtual extern bool LockSize { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(10)]
+        public virtual extern double Rotation { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(11)]
+        public virtual extern short TextOrientation { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
     }
 
     [ComImport, ClassInterface((short) 0), Guid("3724374E-49BA-11D3-8649-00AA00A19667"), TypeLibType((short) 2)]
@@ -133,6 +236,12 @@ namespace BellaRo
         [MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig), SpecialName, DispId(0)]
         [return: MarshalAs(UnmanagedType.Interface)]
         public virtual extern PrireBex get__Item([In, MarshalAs(UnmanagedType.Struct)] object varIndex);
+        [DispId(1)]
+        public virtual extern int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        [DispId(0)]
+        public virtual extern PrireBex this[object varIndex] { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        [DispId(0), MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern PrireBex _Item(object varIndex);
     }
 
     /// <summary>
@@ -152,6 +261,16 @@ namespace BellaRo
         public virtual extern void Start();
         [DispId(8), MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig)]
         public virtual extern void Stop();
+        [DispId(1)]
+        public virtual extern bool IsPanning { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        [DispId(2)]
+        public virtual extern bool BouncePath { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(3)]
+        public virtual extern int Interval { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(4)]
+        public virtual extern short InflateSize { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+        [DispId(5)]
+        public virtual extern bool WhiteFillEdge { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
     }
 
     [ComImport, TypeLibType((short) 2), Guid("37243757-49BA-11D3-8649-00AA00A19667"), ClassInterface((short) 0)]
@@ -231,6 +350,12 @@ namespace BellaRo
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig), DispId(0x15)]
         public virtual extern void SetTextSize([In] int lngSize);
+        [DispId(1)]
+        public virtual extern int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        [DispId(0)]
+        public virtual extern PrireBex this[object varIndex] { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        [DispId(0), MethodImpl(MethodImplOptions.InternalCall)]
+        public virtual extern PrireBex _Item(object varIndex);
     }
 
     /// <summary>
@@ -283,7 +408,91 @@ namespace BellaRo
         [MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig), DispId(40)]
         short Save([MarshalAs(UnmanagedType.BStr), In] string strFileName);
         [DispId(0x27), MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig)]
-        short Load([MarshalAs(UnmanagedType.BStr), In] string strFileName);
+        short Load([MarshalAs(UnmanagedType.BStr), In] string strFileName);        /// <summary>
+        /// The control's properties; colours are OLE_COLOR values and the two fonts are OLE fonts.
+        /// </summary>
+        [DispId(29)]
+        string Version { get; set; }
+        [DispId(5)]
+        short PageWidth { get; set; }
+        [DispId(6)]
+        short PageHeight { get; set; }
+        [DispId(7)]
+        double ZoomLevel { get; set; }
+        [DispId(30)]
+        PrireBexs PrireBexs { get; set; }
+        [DispId(31)]
+        SelPrireBexs SelPrireBexs { get; set; }
+        [DispId(32)]
+        Panning Panning { get; set; }
+        [DispId(8)]
+        string FileName { get; set; }
+        [DispId(-501)]
+        uint BackColor { get; set; }
+        [DispId(-513)]
+        uint ForeColor { get; set; }
+        [DispId(9)]
+        TOOL_STATE DrawShape { get; set; }
+        [DispId(10)]
+        short PageOffsetX { get; set; }
+        [DispId(11)]
+        short PageOffsetY { get; set; }
+        [DispId(33)]
+        bool IsDirty { get; set; }
+        [DispId(12)]
+        string DrawingName { get; set; }
+        [DispId(13)]
+        short SnapSize { get; set; }
+        [DispId(14)]
+        short GridSize { get; set; }
+        [DispId(15)]
+        bool Grid { get; set; }
+        [DispId(16)]
+        bool Border { get; set; }
+        [DispId(17)]
+        int FontAutoScaleMax { get; set; }
+        [DispId(18)]
+        bool Active { get; set; }
+        [DispId(19)]
+        bool EnablePan { get; set; }
+        [DispId(20)]
+        bool Snap { get; set; }
+        [DispId(21)]
+        bool SmoothDraw { get; set; }
+        [DispId(22)]
+        int BlinkInterval { get; set; }
+        [DispId(-512)]
+        stdole.StdFont Font { get; set; }
+        [DispId(23)]
+        uint GridColor { get; set; }
+        [DispId(1)]
+        uint DefaultLineColor { get; set; }
+        [DispId(2)]
+        uint DefaultFillColor { get; set; }
+        [DispId(3)]
+        uint DefaultTextColor { get; set; }
+        [DispId(34)]
+        short ViewLeft { get; set; }
+        [DispId(35)]
+        short ViewTop { get; set; }
+        [DispId(36)]
+        short ViewWidth { get; set; }
+        [DispId(37)]
+        short ViewHeight { get; set; }
+        [DispId(24)]
+        string ExecutablePath { get; set; }
+        [DispId(38)]
+        stdole.StdFont DefaultFont { get; set; }
+        [DispId(25)]
+        bool HandlesEnabled { get; set; }
+        [DispId(26)]
+        bool RubberBandingEnabled { get; set; }
+        [DispId(27)]
+        bool MenuEnabled { get; set; }
+        [DispId(28)]
+        bool HoverEnabled { get; set; }
+        [DispId(4)]
+        bool LeftClickPan { get; set; }
     }
 
     /// <summary>
@@ -352,4 +561,50 @@ namespace BellaRo
 
     [ComVisible(false)]
     public delegate void _DQuadaTraEvents_ZoomChangedEventHandler();
+
+    /// <summary>
+    /// Coclass interfaces, one for each creatable class: each takes the GUID of the class's default
+    /// interface and adds nothing to it. Point has no dispatch interface of its own.
+    /// </summary>
+    [ComImport, Guid("37243738-49BA-11D3-8649-00AA00A19667"), CoClass(typeof(QuadaTraClass))]
+    public interface QuadaTra : _DQuadaTra, _DQuadaTraEvents_Event
+    {
+    }
+
+    [ComImport, Guid("3724374F-49BA-11D3-8649-00AA00A19667"), CoClass(typeof(PrireBexClass))]
+    public interface PrireBex : IPrireBex
+    {
+    }
+
+    [ComImport, Guid("3724374C-49BA-11D3-8649-00AA00A19667"), CoClass(typeof(PrireBexsClass))]
+    public interface PrireBexs : IPrireBexs
+    {
+    }
+
+    [ComImport, Guid("3724375B-49BA-11D3-8649-00AA00A19667"), CoClass(typeof(SelPrireBexsClass))]
+    public interface SelPrireBexs : ISelPrireBexs
+    {
+    }
+
+    [ComImport, Guid("37243752-49BA-11D3-8649-00AA00A19667"), CoClass(typeof(PanningClass))]
+    public interface Panning : IPanning
+    {
+    }
+
+    [ComImport, Guid("37243755-49BA-11D3-8649-00AA00A19667"), CoClass(typeof(PointsClass))]
+    public interface Points : IPoints
+    {
+    }
+
+    public interface Point
+    {
+    }
+
+    /// <summary>
+    /// .NET view of the control's events; _DQuadaTraEvents_EventProvider connects the handlers.
+    /// </summary>
+    [ComEventInterface(typeof(_DQuadaTraEvents), typeof(_DQuadaTraEvents_EventProvider)), ComVisible(false)]
+    public interface _DQuadaTraEvents_Event
+    {
+    }
 }

@@ -638,7 +638,7 @@ namespace BellaRo
 
         public void Dispose()
         {
-            this.Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(this, null);
             GC.SuppressFinalize(this);
         }
     }
@@ -661,6 +661,31 @@ namespace BellaRo
         /// </summary>
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(0x1f)]
         void MoveSize([In] short Left, [In] short Top, [In] short Width, [In] short Height);
+        /// <summary>
+        /// The unit's properties; colours are OLE_COLOR values.
+        /// </summary>
+        [DispId(1)]
+        string Name { get; set; }
+        [DispId(2)]
+        uint FillColor { get; set; }
+        [DispId(3)]
+        uint LineColor { get; set; }
+        [DispId(4)]
+        short LineWidth { get; set; }
+        [DispId(5)]
+        bool ShowText { get; set; }
+        [DispId(6)]
+        bool ShowFill { get; set; }
+        [DispId(7)]
+        bool Blink { get; set; }
+        [DispId(8)]
+        uint BlinkColor { get; set; }
+        [DispId(9)]
+        bool LockSize { get; set; }
+        [DispId(10)]
+        double Rotation { get; set; }
+        [DispId(11)]
+        short TextOrientation { get; set; }
     }
 
     [ComImport, Guid("3724374C-49BA-11D3-8649-00AA00A19667"), InterfaceType((short) 2), TypeLibType(0x1000)]
@@ -703,6 +728,15 @@ namespace BellaRo
         void TextVisible([In] bool bTrue);
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(10)]
         void OverrideUnselectable([In] bool bFlag);
+        /// <summary>
+        /// Count and Item by index or name; _Item answers null for an unknown name.
+        /// </summary>
+        [DispId(1)]
+        int Count { get; }
+        [DispId(0)]
+        PrireBex this[object varIndex] { get; }
+        [DispId(0)]
+        PrireBex _Item(object varIndex);
     }
 
     /// <summary>
@@ -722,6 +756,16 @@ namespace BellaRo
         void ClearPanPath();
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(11)]
         void EditPanPath();
+        [DispId(1)]
+        bool IsPanning { get; }
+        [DispId(2)]
+        bool BouncePath { get; set; }
+        [DispId(3)]
+        int Interval { get; set; }
+        [DispId(4)]
+        short InflateSize { get; set; }
+        [DispId(5)]
+        bool WhiteFillEdge { get; set; }
     }
 
     /// <summary>
@@ -800,5 +844,11 @@ namespace BellaRo
         /// </summary>
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(0x15)]
         void SetTextSize([In] int lngSize);
+        [DispId(1)]
+        int Count { get; }
+        [DispId(0)]
+        PrireBex this[object varIndex] { get; }
+        [DispId(0)]
+        PrireBex _Item(object varIndex);
     }
 }

@@ -13,7 +13,7 @@ namespace AxSALTLICLib {
     ///</summary>
     [System.Windows.Forms.AxHost.ClsidAttribute("{0093e5d7-2d11-11d4-834d-00aa00a19667}")]
     [System.ComponentModel.DesignTimeVisible(true)]
-    public class AxSaltLic : System.Windows.Forms.AxHost
+    public class AxSaltLic : AxHost
     {
         
         /// <summary>
@@ -28,14 +28,14 @@ namespace AxSALTLICLib {
         /// <summary>
         /// Set in CreateSink and used by DetachSink to end the event connection.
         /// </summary>
-        private System.Windows.Forms.AxHost.ConnectionPointCookie cookie;
+        private AxHost.ConnectionPointCookie cookie;
         
         public AxSaltLic() : 
                 base("0093e5d7-2d11-11d4-834d-00aa00a19667")
         {
             // Routes AxHost's own about-box request to the AboutBox method below, which forwards
             // it to the control.
-            SetAboutBoxDelegate(new System.Windows.Forms.AxHost.AboutBoxDelegate(AboutBox));
+            SetAboutBoxDelegate(new AxHost.AboutBoxDelegate(AboutBox));
         }
         
         public virtual bool GenerateLicense(string appName, string title, string prompt)
@@ -100,7 +100,7 @@ namespace AxSALTLICLib {
                 // The sink is registered for the _DSaltLicEvents interface. Any exception is
                 // swallowed, so a failure here leaves cookie null, and the later Disconnect call
                 // also ends in the empty catch.
-                cookie = new System.Windows.Forms.AxHost.ConnectionPointCookie(ocx, eventMulticaster, typeof(SALTLICLib._DSaltLicEvents));
+                cookie = new AxHost.ConnectionPointCookie(ocx, eventMulticaster, typeof(SALTLICLib._DSaltLicEvents));
             }
             catch (System.Exception)
             {

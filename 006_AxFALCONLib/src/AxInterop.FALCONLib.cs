@@ -14,6 +14,7 @@ namespace AxFALCONLib
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
     using System.Windows.Forms;
+    using AxHost = global::AxHost;
 
     /// <summary>
     /// DefaultEvent makes UpdateText the event the designer wires up when the control is

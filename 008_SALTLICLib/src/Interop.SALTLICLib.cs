@@ -187,5 +187,32 @@ namespace SALTLICLib
         [System.Runtime.InteropServices.DispId(-552)]
         void AboutBox();
     }
+    
+    /// <summary>
+    /// Coclass interface of the control: its dispatch interface together with its event interface.
+    /// </summary>
+    [System.Runtime.InteropServices.Guid("0093E5D5-2D11-11D4-834D-00AA00A19667")]
+    [System.Runtime.InteropServices.CoClass(typeof(SaltLicClass))]
+    [System.Runtime.InteropServices.ComImport()]
+    public interface SaltLic : _DSaltLic, _DSaltLicEvents_Event
+    {
+    }
+    
+    /// <summary>
+    /// The control's outgoing dispatch interface; it declares no events.
+    /// </summary>
+    [System.Runtime.InteropServices.InterfaceType(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIDispatch)]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
+    [System.Runtime.InteropServices.Guid("0093E5D6-2D11-11D4-834D-00AA00A19667")]
+    [System.Runtime.InteropServices.ComImport()]
+    public interface _DSaltLicEvents
+    {
+    }
+    
+    [System.Runtime.InteropServices.ComEventInterface(typeof(_DSaltLicEvents), typeof(_DSaltLicEvents_EventProvider))]
+    [System.Runtime.InteropServices.ComVisible(false)]
+    public interface _DSaltLicEvents_Event
+    {
+    }
 }
 #pragma warning restore CS1591
