@@ -45,3 +45,22 @@ Module UI
         Return condition()
     End Function
 End Module
+
+''' <summary>Finds the program's forms and controls as a user sees them.</summary>
+Module Find
+    ''' <summary>Runs the action on the first shown form of type T once it appears (a modal dialog included).</summary>
+    Public Sub WhenShown(Of T As Form)(action As Action(Of T))
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If TypeOf f Is T AndAlso f.Visible Then
+                                           timer.Stop()
+                                           timer.Dispose()
+                                           action(CType(f, T))
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+    End Sub
+End Module

@@ -129,7 +129,7 @@ EventExitSub:
     ' means the dialog was cancelled and nothing is inserted.
     sTemplate = PromptForOpenWithPreview(Me, New OpenFileDialog, GetPath() & "\Templates", msDefTplExt, "Templates (*." & msDefTplExt & ")|*." & msDefTplExt & "|" & msFileFilter)
     If sTemplate <> "" Then
-      quadaTra.InsertFileFromClient(sTemplate)
+      quadaTra.InsertFileFromClient(sTemplate, 0, 0, False)
 
       ' make sure the objects can be moved
       For i = 0 To quadaTra.SelPrireBexs.Count - 1
@@ -161,36 +161,36 @@ EventExitSub:
   End Sub
 
   Public Sub mnuDrawRoundedRectagle_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDrawRoundedRectagle.Click
-    quadaTra.DrawShape = TOOL_STATE.tsRndRect
+    quadaTra.DrawShape = TOOL_STATE.TOOL_ROUNDRECTANGLE
   End Sub
 
   Public Sub mnuDrawSelect_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDrawSelect.Click
-    quadaTra.DrawShape = TOOL_STATE.tsSelect
+    quadaTra.DrawShape = TOOL_STATE.TOOL_SELECT
   End Sub
 
   Public Sub mnuDrawCircles_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDrawCircles.Click
-    quadaTra.DrawShape = TOOL_STATE.tsCircle
+    quadaTra.DrawShape = TOOL_STATE.TOOL_ELLIPSE
   End Sub
 
   Public Sub mnuDrawLines_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDrawLines.Click
-    quadaTra.DrawShape = TOOL_STATE.tsLine
+    quadaTra.DrawShape = TOOL_STATE.TOOL_LINE
   End Sub
 
   Public Sub mnuDrawPolygon_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDrawPolygon.Click
-    quadaTra.DrawShape = TOOL_STATE.tsPolygon
+    quadaTra.DrawShape = TOOL_STATE.TOOL_POLYGON
   End Sub
 
   Public Sub mnuDrawPolyline_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDrawPolyline.Click
-    quadaTra.DrawShape = TOOL_STATE.tsPolyline
+    quadaTra.DrawShape = TOOL_STATE.TOOL_POLYLINE
   End Sub
 
   Public Sub mnuDrawRectangles_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDrawRectangles.Click
-    quadaTra.DrawShape = TOOL_STATE.tsRect
+    quadaTra.DrawShape = TOOL_STATE.TOOL_RECTANGLE
   End Sub
 
   Public Sub mnuDrawUnits_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDrawUnits.Click
     ' Selects the same tsRect tool as mnuDrawRectangles.
-    quadaTra.DrawShape = TOOL_STATE.tsRect
+    quadaTra.DrawShape = TOOL_STATE.TOOL_RECTANGLE
   End Sub
 
   Public Sub mnuFileManageTemplates_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileManageTemplates.Click
@@ -333,7 +333,7 @@ Bye2:
   Public Sub mnuFilePrintWindow_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFilePrintWindow.Click
     ' Unlike File Print, this does not print at once; it switches the drawing to the print-view
     ' tool.
-    quadaTra.DrawShape = TOOL_STATE.tsPrintView
+    quadaTra.DrawShape = TOOL_STATE.TOOL_PRINTWINDOW
   End Sub
 
   Public Sub mnuFileResize_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileResize.Click
@@ -488,7 +488,7 @@ Bye2:
   End Sub
 
   Public Sub mnuViewZoomWindow_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuViewZoomWindow.Click
-    quadaTra.DrawShape = TOOL_STATE.tsZoomTool
+    quadaTra.DrawShape = TOOL_STATE.TOOL_ZOOMWINDOW
   End Sub
 
   Private Sub sbStatusBar_PanelClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.StatusBarPanelClickEventArgs) Handles sbStatusBar.PanelClick

@@ -103,6 +103,13 @@ Partial Friend Class frmMain
     ''' A colour held as a 32-bit Integer rather than a Color value.
     ''' </summary>
     Private mlMapUnitColor As Integer
+    ''' <summary>
+    ''' The grid, zoom and view saved when a test pan starts and put back when it stops.
+    ''' </summary>
+    Private mlOldGrid As Boolean
+    Private mdOldZoomLevel As Double
+    Private mlOldViewLeft As Integer
+    Private mlOldViewTop As Integer
 
     ' Viewer password -- set here so as to hide it from the binary file.
     ' The Siteviewer will call this same password thing.
