@@ -46,21 +46,69 @@ Module UI
     End Function
 End Module
 
-''' <summary>Finds the program's forms and controls as a user sees them.</summary>
+''' <summary>
+''' Answers the program's dialogs as a user would: each expected dialog is handled, in the order
+''' given, when a shown form matches it (a modal one included, from inside its message loop).
+''' </summary>
 Module Find
-    ''' <summary>Runs the action on the first shown form of type T once it appears (a modal dialog included).</summary>
-    Public Sub WhenShown(Of T As Form)(action As Action(Of T))
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If TypeOf f Is T AndAlso f.Visible Then
-                                           timer.Stop()
-                                           timer.Dispose()
-                                           action(CType(f, T))
-                                           Exit For
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
+    Private ReadOnly pending As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
+    Private ReadOnly handled As New HashSet(Of Form)
+    Private timer As Timer
+
+    Public Sub WhenShown(Of T As Form)(action As Action(Of T), Optional match As Func(Of T, Boolean) = Nothing)
+        pending.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
+            Function(f) TypeOf f Is T AndAlso (match Is Nothing OrElse match(CType(f, T))), Sub(f) action(CType(f, T))))
+        If timer Is Nothing Then
+            timer = New Timer With {.Interval = 50}
+            AddHandler timer.Tick, AddressOf Tick
+            timer.Start()
+        End If
     End Sub
+
+    Private Sub Tick(sender As Object, e As EventArgs)
+        If pending.Count = 0 Then Return
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.Visible AndAlso Not handled.Contains(f) AndAlso pending(0).Key(f) Then
+                handled.Add(f)
+                Dim act As Action(Of Form) = pending(0).Value
+                pending.RemoveAt(0)
+                act(f)
+                Return
+            End If
+        Next
+    End Sub
+
+    ''' <summary>True when every expected dialog was shown; forgets those that weren't.</summary>
+    Public Function AllAnswered() As Boolean
+        AllAnswered = pending.Count = 0
+        pending.Clear()
+    End Function
+
+    ''' <summary>Types the text into the InputBox with this title and presses OK (Nothing presses Cancel).</summary>
+    Public Sub Answer(title As String, text As String)
+        WhenShown(Of Form)(Sub(f)
+                               If text IsNot Nothing Then f.Controls.OfType(Of TextBox).First().Text = text
+                               Click(f, If(text Is Nothing, "Cancel", "OK"))
+                           End Sub, Function(f) f.Text = title AndAlso f.Controls.OfType(Of TextBox).Any())
+    End Sub
+
+    ''' <summary>Presses the button of the message box with this title, keeping its message in seen.</summary>
+    Public Sub Press(title As String, button As String, Optional seen As List(Of String) = Nothing)
+        WhenShown(Of Form)(Sub(f)
+                               seen?.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                               Click(f, button)
+                           End Sub, Function(f) f.Text = title AndAlso f.GetType().Name = "MessageBoxForm")
+    End Sub
+
+    ''' <summary>Clicks the button with this caption (access keys ignored) anywhere on the form.</summary>
+    Public Function Click(parent As Control, caption As String) As Boolean
+        For Each c As Control In parent.Controls
+            If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = caption Then
+                CType(c, Button).PerformClick()
+                Return True
+            End If
+            If c.HasChildren AndAlso Click(c, caption) Then Return True
+        Next
+        Return False
+    End Function
 End Module

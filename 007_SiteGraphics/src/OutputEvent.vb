@@ -146,3 +146,33 @@ Public Class OutputEvent
     End Function
 
 End Class
+
+''' <summary>
+''' The panel's relay output event types, numbered from 1 in this order.
+''' </summary>
+Public Enum OutputEventTypes
+    relayOnByHost = 1
+    relayOffByHost
+    relayHeldByHost
+    relayUnheldByHost
+    relayLockedByHost
+    relayUnlockedByHost
+    relayOnByLights
+    relayOffByLights
+    relayOnByHovered
+    relayOnByTime
+    relayOffByTime
+    relayOnByAlarm
+    relayOffByAlarm
+    relayOnByScript
+    relayOffByScript
+    relayOnByInput
+    HostCmdIgnoredHolding
+    alarmCmdIgnoredHolding
+    lightsCmdIgnoredHolding
+    scheduleCmdIgnored
+    IOScriptCmdIgnored
+    relayCmdIgnoredLocked
+    alarmGlobalOn
+    alarmGlobalOff
+End Enum

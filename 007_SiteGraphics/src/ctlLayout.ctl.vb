@@ -429,6 +429,26 @@ Friend Class ctlLayout
         If m_DebugMode Then AddTextEvent("Update Time: " & strTime, 0)
     End Sub
 
+    ''' <summary>
+    ''' Adds one line at the end of the event log in the given OLE colour (0 black, 255 red,
+    ''' 16711680 blue) and scrolls to it; the oldest lines go once there are more than MaxEvents.
+    ''' </summary>
+    Public Sub AddTextEvent(ByVal strText As String, ByVal lColor As Integer)
+        With txtEvent
+            .ReadOnly = False
+            .Select(.TextLength, 0)
+            .SelectionColor = System.Drawing.ColorTranslator.FromOle(lColor)
+            .SelectedText = If(.TextLength > 0, vbLf, "") & strText
+            Do While m_MaxEvents > 0 And .Lines.Length > m_MaxEvents
+                .Select(0, .GetFirstCharIndexFromLine(1))
+                .SelectedText = ""
+            Loop
+            .ReadOnly = True
+            .Select(.TextLength, 0)
+            .ScrollToCaret()
+        End With
+    End Sub
+
     Public Sub UnselectAllObjects()
         QuadaTra.SelPrireBexs.UnSelect()
     End Sub
