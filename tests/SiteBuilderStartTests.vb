@@ -10,7 +10,7 @@ Public Class SiteBuilderStartTests
                                                               groups = String.Join(",", f.tvwTemplates.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                                                               zoomPanel = f.sbStatusBar.Panels("sbpZoomlevel").Text
                                                               f.Close()
-                                                          End Sub)
+                                                          End Sub, Function(f) Application.MessageLoop)
                    SiteBuilder.Routines.Main()
                    Assert.True(shown)
                    Assert.Equal("Units,Features,Other", groups)

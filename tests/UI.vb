@@ -72,7 +72,8 @@ Module Find
                 handled.Add(f)
                 Dim act As Action(Of Form) = pending(0).Value
                 pending.RemoveAt(0)
-                act(f)
+                ' Run after this tick, so that a dialog the action opens is answered in turn.
+                f.BeginInvoke(New Action(Sub() act(f)))
                 Return
             End If
         Next
@@ -98,6 +99,18 @@ Module Find
                                seen?.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
                                Click(f, button)
                            End Sub, Function(f) f.Text = title AndAlso f.GetType().Name = "MessageBoxForm")
+    End Sub
+
+    ''' <summary>Types the path into the file dialog with this title and presses its button (Nothing presses Cancel).</summary>
+    Public Sub ChooseFile(title As String, path As String)
+        WhenShown(Of Form)(Sub(f)
+                               If path Is Nothing Then
+                                   Click(f, "Cancel")
+                               Else
+                                   f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                                   Click(f, If(title = "Open", "Open", "Save"))
+                               End If
+                           End Sub, Function(f) f.Text = title AndAlso f.GetType().Name = "DialogForm")
     End Sub
 
     ''' <summary>Clicks the button with this caption (access keys ignored) anywhere on the form.</summary>

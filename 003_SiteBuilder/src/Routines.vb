@@ -109,12 +109,14 @@ Module Routines
             ' Without quotes the whole command line is treated as one path, spaces included.
             srString = Command()
         End If
+        ' Showing the form runs frmMain_Load first (settings, password, templates), so a file
+        ' named on the command line then opens in the ready window and keeps its title and MRU.
+        fMainForm.Show()
         If Len(srString) > 0 Then 'If it was, see if the file exists
             ' Errors from checking or loading the file are ignored, so a bad argument still lets
             ' the main form open.
             On Error Resume Next
             If FileExists(srString) Then
-                ' The file is loaded before Application.Run shows the form.
                 fMainForm.LoadFile(srString)
             End If
         End If

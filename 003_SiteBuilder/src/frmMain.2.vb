@@ -613,8 +613,9 @@ tagError:
 		End If
 	End Sub
 	''' <summary>
-	''' A Save result of 0 counts as failure. The message then says whether the target exists and is
-	''' read-only; any other result records the name.
+	''' A Save result of 0 counts as failure, and the function returns False. The message then says
+	''' whether the target exists and is read-only; any other result records the name and returns
+	''' True.
 	''' </summary>
 	Private Function SaveFile(ByRef strFileName As String) As Boolean
         If Routines.quadaTra.Save(strFileName) = 0 Then
@@ -635,6 +636,7 @@ tagError:
             Routines.quadaTra.FileName = strFileName
             Text = FileUtilities.GetFileName(strFileName) & " - " & System.Reflection.Assembly.GetExecutingAssembly().GetName().Name
             AddFileMRU(strFileName)
+            SaveFile = True
         End If
     End Function
 End Class

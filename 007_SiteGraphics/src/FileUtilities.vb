@@ -363,8 +363,8 @@ Module FileUtilities
     End Sub
 
     ''' <summary>
-    ''' Returns the folder part before the last backslash, without the backslash: for C:\a\b.txt the
-    ''' loop stops at 5 and Left keeps C:\a.
+    ''' Returns the folder part before the last backslash (or slash, the separator of paths from
+    ''' Mono's file dialogs), without it: for C:\a\b.txt the loop stops at 5 and Left keeps C:\a.
     ''' </summary>
     Public Function StripFileName(ByVal strFileName As String) As String
 
@@ -372,7 +372,7 @@ Module FileUtilities
         Dim i As Short
 
         For i = Len(strFileName) To 1 Step -1
-            If Mid(strFileName, i, 1) = "\" Then Exit For
+            If Mid(strFileName, i, 1) = "\" Or Mid(strFileName, i, 1) = "/" Then Exit For
         Next i
 
         StripFileName = Left(strFileName, i - 1)
@@ -380,8 +380,8 @@ Module FileUtilities
     End Function
 
     ''' <summary>
-    ''' Returns the text after the last backslash: for C:\a\b.txt the loop stops at 5 and Mid from 6
-    ''' gives b.txt. With no backslash the loop ends at 0 and the whole string comes back.
+    ''' Returns the text after the last backslash or slash: for C:\a\b.txt the loop stops at 5 and
+    ''' Mid from 6 gives b.txt. With neither the loop ends at 0 and the whole string comes back.
     ''' </summary>
     Public Function GetFileName(ByVal strFileName As String) As String
 
@@ -389,7 +389,7 @@ Module FileUtilities
         Dim i As Short
 
         For i = Len(strFileName) To 1 Step -1
-            If Mid(strFileName, i, 1) = "\" Then Exit For
+            If Mid(strFileName, i, 1) = "\" Or Mid(strFileName, i, 1) = "/" Then Exit For
         Next i
 
         GetFileName = Mid(strFileName, i + 1)
