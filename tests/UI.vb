@@ -125,3 +125,35 @@ Module Find
         Return False
     End Function
 End Module
+
+''' <summary>Sends mouse and keys to a control as Windows Forms delivers them, through its own On... methods.</summary>
+Module Input
+    Private Sub Raise(c As Control, method As String, e As EventArgs)
+        c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>The drawing inside a drawing control's ActiveX host.</summary>
+    Public Function Drawing(host As AxBellaRo.AxQuadaTra) As Control
+        Return host.Controls(0)
+    End Function
+
+    Public Sub Click(c As Control, x As Integer, y As Integer, Optional button As MouseButtons = MouseButtons.Left)
+        Raise(c, "OnMouseDown", New MouseEventArgs(button, 1, x, y, 0))
+        Raise(c, "OnMouseUp", New MouseEventArgs(button, 1, x, y, 0))
+    End Sub
+
+    Public Sub Drag(c As Control, x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer)
+        Raise(c, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x1, y1, 0))
+        Raise(c, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, x2, y2, 0))
+        Raise(c, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x2, y2, 0))
+    End Sub
+
+    Public Sub Type(c As Control, ch As Char)
+        Raise(c, "OnKeyPress", New KeyPressEventArgs(ch))
+    End Sub
+
+    Public Sub PressKey(c As Control, key As Keys)
+        Raise(c, "OnKeyDown", New KeyEventArgs(key))
+        Raise(c, "OnKeyUp", New KeyEventArgs(key))
+    End Sub
+End Module

@@ -137,42 +137,43 @@ Module quadaTraRoutines
             Select Case Direction
 
                 Case QuadaTraDirections.idLeft
-                    ' Width is in twips, so dividing by twips per pixel gives pixels; e.g. 9000
-                    ' twips at 15 twips per pixel is 600 pixels, times 0.5 is 300.
-                    sPanHoriz = (-quadaTra.Width / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent
+                    ' Width is in pixels; turned into twips and divided by twips per pixel it
+                    ' gives pixels again; e.g. 600 pixels (9000 twips at 15 twips per pixel),
+                    ' times 0.5 is 300.
+                    sPanHoriz = (-Compatibility.VB6.Support.PixelsToTwipsX(quadaTra.Width) / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent
                     sPanVert = 0
 
                 Case QuadaTraDirections.idRight
-                    sPanHoriz = (quadaTra.Width / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent
+                    sPanHoriz = (Compatibility.VB6.Support.PixelsToTwipsX(quadaTra.Width) / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent
                     sPanVert = 0
 
                 Case QuadaTraDirections.idUp
                     sPanHoriz = 0
-                    sPanVert = (-quadaTra.Height / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent
+                    sPanVert = (-Compatibility.VB6.Support.PixelsToTwipsY(quadaTra.Height) / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent
 
                 Case QuadaTraDirections.idDown
                     sPanHoriz = 0
-                    sPanVert = (quadaTra.Height / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent
+                    sPanVert = (Compatibility.VB6.Support.PixelsToTwipsY(quadaTra.Height) / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent
 
                 ' Centre leaves both offsets at 0, so the loop below still runs but each pan call
                 ' moves by zero.
                 Case QuadaTraDirections.idCenter
 
                 Case QuadaTraDirections.idLeftDown
-                    sPanHoriz = (-quadaTra.Width / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent
-                    sPanVert = (quadaTra.Height / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent
+                    sPanHoriz = (-Compatibility.VB6.Support.PixelsToTwipsX(quadaTra.Width) / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent
+                    sPanVert = (Compatibility.VB6.Support.PixelsToTwipsY(quadaTra.Height) / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent
 
                 Case QuadaTraDirections.idRightDown
-                    sPanHoriz = (quadaTra.Width / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent
-                    sPanVert = (quadaTra.Height / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent
+                    sPanHoriz = (Compatibility.VB6.Support.PixelsToTwipsX(quadaTra.Width) / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent
+                    sPanVert = (Compatibility.VB6.Support.PixelsToTwipsY(quadaTra.Height) / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent
 
                 Case QuadaTraDirections.idLeftUp
-                    sPanHoriz = (-quadaTra.Width / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent
-                    sPanVert = (-quadaTra.Height / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent
+                    sPanHoriz = (-Compatibility.VB6.Support.PixelsToTwipsX(quadaTra.Width) / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent
+                    sPanVert = (-Compatibility.VB6.Support.PixelsToTwipsY(quadaTra.Height) / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent
 
                 Case QuadaTraDirections.idRightUp
-                    sPanHoriz = (quadaTra.Width / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent
-                    sPanVert = (-quadaTra.Height / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent
+                    sPanHoriz = (Compatibility.VB6.Support.PixelsToTwipsX(quadaTra.Width) / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent
+                    sPanVert = (-Compatibility.VB6.Support.PixelsToTwipsY(quadaTra.Height) / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent
 
             End Select
 
@@ -189,30 +190,30 @@ Module quadaTraRoutines
             Select Case Direction
 
                 Case QuadaTraDirections.idLeft
-                    quadaTra.Pan((-quadaTra.Width / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent, 0)
+                    quadaTra.Pan((-Compatibility.VB6.Support.PixelsToTwipsX(quadaTra.Width) / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent, 0)
 
                 Case QuadaTraDirections.idRight
-                    quadaTra.Pan((quadaTra.Width / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent, 0)
+                    quadaTra.Pan((Compatibility.VB6.Support.PixelsToTwipsX(quadaTra.Width) / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent, 0)
 
                 Case QuadaTraDirections.idUp
-                    quadaTra.Pan(0, (-quadaTra.Height / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent)
+                    quadaTra.Pan(0, (-Compatibility.VB6.Support.PixelsToTwipsY(quadaTra.Height) / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent)
 
                 Case QuadaTraDirections.idDown
-                    quadaTra.Pan(0, (quadaTra.Height / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent)
+                    quadaTra.Pan(0, (Compatibility.VB6.Support.PixelsToTwipsY(quadaTra.Height) / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent)
 
                 Case QuadaTraDirections.idCenter
 
                 Case QuadaTraDirections.idLeftDown
-                    quadaTra.Pan((-quadaTra.Width / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent, (quadaTra.Height / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent)
+                    quadaTra.Pan((-Compatibility.VB6.Support.PixelsToTwipsX(quadaTra.Width) / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent, (Compatibility.VB6.Support.PixelsToTwipsY(quadaTra.Height) / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent)
 
                 Case QuadaTraDirections.idRightDown
-                    quadaTra.Pan((quadaTra.Width / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent, (quadaTra.Height / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent)
+                    quadaTra.Pan((Compatibility.VB6.Support.PixelsToTwipsX(quadaTra.Width) / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent, (Compatibility.VB6.Support.PixelsToTwipsY(quadaTra.Height) / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent)
 
                 Case QuadaTraDirections.idLeftUp
-                    quadaTra.Pan((-quadaTra.Width / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent, (-quadaTra.Height / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent)
+                    quadaTra.Pan((-Compatibility.VB6.Support.PixelsToTwipsX(quadaTra.Width) / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent, (-Compatibility.VB6.Support.PixelsToTwipsY(quadaTra.Height) / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent)
 
                 Case QuadaTraDirections.idRightUp
-                    quadaTra.Pan((quadaTra.Width / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent, (-quadaTra.Height / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent)
+                    quadaTra.Pan((Compatibility.VB6.Support.PixelsToTwipsX(quadaTra.Width) / Compatibility.VB6.Support.TwipsPerPixelX()) * msPanPercent, (-Compatibility.VB6.Support.PixelsToTwipsY(quadaTra.Height) / Compatibility.VB6.Support.TwipsPerPixelY()) * msPanPercent)
 
             End Select
 
