@@ -26,6 +26,20 @@ Module Builder
         f.Dispose()
     End Sub
 
+    ''' <summary>The place and size of each named object of the drawing, as the drawing control saves them.</summary>
+    Public Function Boxes(q As AxBellaRo.AxQuadaTra) As Dictionary(Of String, String)
+        Dim shown As String = q.FileName, dirty As Boolean = q.IsDirty
+        q.Save(InFolder("Boxes.pti"))
+        q.FileName = shown
+        q.IsDirty = dirty
+        Dim found As New Dictionary(Of String, String)
+        For Each line As String In IO.File.ReadAllLines(InFolder("Boxes.pti")).Where(Function(l) l.StartsWith("unit" & vbTab))
+            Dim fields = line.Split(CChar(vbTab)).Where(Function(x) x.Contains("=")).ToDictionary(Function(x) x.Split("="c)(0), Function(x) x.Substring(x.IndexOf("="c) + 1))
+            If fields("name") <> "" Then found(fields("name")) = fields("box")
+        Next
+        Return found
+    End Function
+
     ''' <summary>Saves a layout of units named by the names given, side by side, through the drawing control.</summary>
     Public Function Layout(file As String, ParamArray units() As String) As String
         Using q As New AxBellaRo.AxQuadaTra

@@ -113,6 +113,26 @@ Module Find
                            End Sub, Function(f) f.Text = title AndAlso f.GetType().Name = "DialogForm")
     End Sub
 
+    ''' <summary>Picks the colour dialog's base colour at this place in its palette and presses OK; the colour goes into picked.</summary>
+    Public Sub PickColor(index As Integer, picked As List(Of Color))
+        WhenShown(Of Form)(Sub(f)
+                               Dim palette = f.Controls.Cast(Of Control).First(Function(c) c.GetType().Name = "BaseColorControl")
+                               Dim swatch = palette.Controls.Cast(Of Control).Where(Function(c) c.GetType().Name = "SmallColorControl").ElementAt(index)
+                               swatch.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(swatch, {EventArgs.Empty})
+                               picked.Add(CType(swatch.GetType().GetProperty("InternalColor").GetValue(swatch), Color))
+                               Click(f, "OK")
+                           End Sub, Function(f) f.Text = "Color" AndAlso f.GetType().Name = "DialogForm")
+    End Sub
+
+    ''' <summary>Picks this size in the font dialog and presses OK.</summary>
+    Public Sub PickFontSize(size As String)
+        WhenShown(Of Form)(Sub(f)
+                               Dim sizes = f.Controls.OfType(Of ListBox).OrderBy(Function(l) l.Left).Last()
+                               sizes.SelectedItem = sizes.Items.Cast(Of Object).First(Function(i) i.ToString() = size)
+                               Click(f, "OK")
+                           End Sub, Function(f) f.Text = "Font" AndAlso f.GetType().Name = "DialogForm")
+    End Sub
+
     ''' <summary>Clicks the button with this caption (access keys ignored) anywhere on the form.</summary>
     Public Function Click(parent As Control, caption As String) As Boolean
         For Each c As Control In parent.Controls
@@ -136,6 +156,17 @@ Module Input
     Public Function Drawing(host As AxBellaRo.AxQuadaTra) As Control
         Return host.Controls(0)
     End Function
+
+    ''' <summary>Where a page point of the drawing shows in the control.</summary>
+    Public Function Spot(host As AxBellaRo.AxQuadaTra, x As Double, y As Double) As Point
+        Return New Point(CInt((x - host.ViewLeft) * host.ZoomLevel / 100), CInt((y - host.ViewTop) * host.ZoomLevel / 100))
+    End Function
+
+    ''' <summary>Drags across the drawing between two page points.</summary>
+    Public Sub DragOver(host As AxBellaRo.AxQuadaTra, x1 As Double, y1 As Double, x2 As Double, y2 As Double)
+        Dim a = Spot(host, x1, y1), b = Spot(host, x2, y2)
+        Drag(Drawing(host), a.X, a.Y, b.X, b.Y)
+    End Sub
 
     Public Sub Click(c As Control, x As Integer, y As Integer, Optional button As MouseButtons = MouseButtons.Left)
         Raise(c, "OnMouseDown", New MouseEventArgs(button, 1, x, y, 0))
