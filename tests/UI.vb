@@ -52,7 +52,9 @@ End Module
 ''' </summary>
 Module Find
     Private ReadOnly pending As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
+    ''' <summary>Forms whose answer is on its way, so that no other answer takes them meanwhile.</summary>
     Private ReadOnly handled As New HashSet(Of Form)
+    Private ReadOnly failures As New List(Of Exception)
     Private timer As Timer
 
     Public Sub WhenShown(Of T As Form)(action As Action(Of T), Optional match As Func(Of T, Boolean) = Nothing)
@@ -73,16 +75,30 @@ Module Find
                 Dim act As Action(Of Form) = pending(0).Value
                 pending.RemoveAt(0)
                 ' Run after this tick, so that a dialog the action opens is answered in turn.
-                f.BeginInvoke(New Action(Sub() act(f)))
+                f.BeginInvoke(New Action(Sub()
+                                             Try
+                                                 act(f)
+                                             Catch ex As Exception
+                                                 failures.Add(ex)
+                                                 f.Close()
+                                             Finally
+                                                 handled.Remove(f)
+                                             End Try
+                                         End Sub))
                 Return
             End If
         Next
     End Sub
 
-    ''' <summary>True when every expected dialog was shown; forgets those that weren't.</summary>
+    ''' <summary>True when every expected dialog was shown; forgets those that weren't, and rethrows what answering one threw.</summary>
     Public Function AllAnswered() As Boolean
         AllAnswered = pending.Count = 0
         pending.Clear()
+        If failures.Count > 0 Then
+            Dim failure = failures(0)
+            failures.Clear()
+            Throw New Exception("Answering a dialog failed", failure)
+        End If
     End Function
 
     ''' <summary>Types the text into the InputBox with this title and presses OK (Nothing presses Cancel).</summary>
@@ -177,6 +193,15 @@ Module Input
         Raise(c, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x1, y1, 0))
         Raise(c, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, x2, y2, 0))
         Raise(c, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x2, y2, 0))
+    End Sub
+
+    ''' <summary>One mouse event (OnMouseDown, OnMouseMove or OnMouseUp) with the left button.</summary>
+    Public Sub Mouse(c As Control, method As String, x As Integer, y As Integer)
+        Raise(c, method, New MouseEventArgs(MouseButtons.Left, If(method = "OnMouseMove", 0, 1), x, y, 0))
+    End Sub
+
+    Public Sub NodeClick(tree As TreeView, node As TreeNode)
+        Raise(tree, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, node.Bounds.X + 2, node.Bounds.Y + 2))
     End Sub
 
     Public Sub Type(c As Control, ch As Char)

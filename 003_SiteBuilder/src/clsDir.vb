@@ -69,12 +69,12 @@ Friend Class clsDir
 			'//g to next item
 			On Error Resume Next
 			'//check for a directory
-			If (GetAttr(szDir & filename) And Microsoft.VisualBasic.FileAttribute.Directory) <> Microsoft.VisualBasic.FileAttribute.Directory Then
+			If (GetAttr(szDir & "\" & filename) And Microsoft.VisualBasic.FileAttribute.Directory) <> Microsoft.VisualBasic.FileAttribute.Directory Then
 				'// if no error add it
 				If Err.Number = 5 Then
 					Err.Clear()
 				End If
-				If filename <> "." Or filename <> ".." Then
+				If filename <> "." And filename <> ".." Then
 					FileList.Add(filename)
 				End If
 			End If

@@ -47,12 +47,12 @@ Friend Class frmLogin
     Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
         fValidPassword = (txtPassword.Text = strValidPassword)
         If fValidPassword And fChangePassword Then strNewPassword = txtNewPassword.Text
-        Hide()
+        DialogResult = DialogResult.OK
     End Sub
 
     Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
         fValidPassword = False
-        Hide()
+        DialogResult = DialogResult.Cancel
     End Sub
 
 End Class

@@ -499,7 +499,7 @@ tagError:
         ' The "Templates" node is created only when the folder itself holds matching files.
         If dirTemp.FileList.Count > 0 Then
             objParentNode = tvwTemplates.Nodes.Add("Templates", "Templates", 2, 3)             'add node
-            objParentNode.Tag = dirSubs.RootDir
+            objParentNode.Tag = dirTemp.RootDir
 
             ' Add the new entry in the combo array
             For i = 1 To dirTemp.FileList.Count

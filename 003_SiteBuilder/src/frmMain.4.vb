@@ -498,7 +498,7 @@ Cancel_Click:
 			' at the node's Tag path from disk.
 			If MsgBox("Are you sure you want to permanently delete this template (" & tvwTemplates.SelectedNode.Text & ")?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, "Delete Template") = MsgBoxResult.Yes Then
 				Kill(selectedDir)
-				tvwTemplates.Nodes.Remove(tvwTemplates.SelectedNode)
+				tvwTemplates.SelectedNode.Remove()
 				Try
 					' The preview is cleared because it may still be showing the deleted template;
 					' a failure there is ignored.
