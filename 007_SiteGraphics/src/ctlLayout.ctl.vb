@@ -430,23 +430,39 @@ Friend Class ctlLayout
     End Sub
 
     ''' <summary>
+    ''' The lines of the event log and the OLE colour of each, the welcome line included.
+    ''' </summary>
+    Private m_EventLines As List(Of String)
+    Private m_EventColors As New List(Of Integer)
+
+    ''' <summary>
     ''' Adds one line at the end of the event log in the given OLE colour (0 black, 255 red,
-    ''' 16711680 blue) and scrolls to it; the oldest lines go once there are more than MaxEvents.
+    ''' 16711680 blue) and scrolls to it; once there are more than MaxEvents lines the oldest go.
+    ''' The log is written whole, as rich text with one colour a line.
     ''' </summary>
     Public Sub AddTextEvent(ByVal strText As String, ByVal lColor As Integer)
-        With txtEvent
-            .ReadOnly = False
-            .Select(.TextLength, 0)
-            .SelectionColor = System.Drawing.ColorTranslator.FromOle(lColor)
-            .SelectedText = If(.TextLength > 0, vbLf, "") & strText
-            Do While m_MaxEvents > 0 And .Lines.Length > m_MaxEvents
-                .Select(0, .GetFirstCharIndexFromLine(1))
-                .SelectedText = ""
-            Loop
-            .ReadOnly = True
-            .Select(.TextLength, 0)
-            .ScrollToCaret()
-        End With
+        If m_EventLines Is Nothing Then
+            m_EventLines = New List(Of String)(txtEvent.Lines)
+            m_EventColors.AddRange(New Integer(m_EventLines.Count - 1) {})
+        End If
+        m_EventLines.Add(strText)
+        m_EventColors.Add(lColor)
+        If m_MaxEvents > 0 And m_EventLines.Count > m_MaxEvents Then
+            m_EventLines.RemoveRange(0, m_EventLines.Count - m_MaxEvents)
+            m_EventColors.RemoveRange(0, m_EventColors.Count - m_MaxEvents)
+        End If
+        Dim rtf As New System.Text.StringBuilder("{\rtf1\ansi{\colortbl ;")
+        For Each lOle As Integer In m_EventColors
+            Dim oColor As Color = System.Drawing.ColorTranslator.FromOle(lOle)
+            rtf.Append("\red" & oColor.R & "\green" & oColor.G & "\blue" & oColor.B & ";")
+        Next
+        rtf.Append("}")
+        For i As Integer = 0 To m_EventLines.Count - 1
+            rtf.Append(If(i > 0, "\par ", "") & "\cf" & (i + 1) & " " & m_EventLines(i).Replace("\", "\\").Replace("{", "\{").Replace("}", "\}"))
+        Next
+        txtEvent.Rtf = rtf.Append("}").ToString()
+        txtEvent.Select(txtEvent.TextLength, 0)
+        txtEvent.ScrollToCaret()
     End Sub
 
     Public Sub UnselectAllObjects()
