@@ -1,14 +1,14 @@
 ''' <summary>SiteGraphics's display, created behind the licence check, and the panel lines that feed it.</summary>
 Module Display
     Public ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory
-    ''' <summary>The port file of FalconPort 8, "Com9", in the working folder.</summary>
-    Public ReadOnly Port As String = IO.Path.Combine(Environment.CurrentDirectory, "Com9")
+    ''' <summary>The port file of FalconPort 7, "Com8", in the working folder.</summary>
+    Public ReadOnly Port As String = IO.Path.Combine(Environment.CurrentDirectory, "Com8")
 
     ''' <summary>
     ''' Saves a layout of these units side by side into the program's folder, as SiteBuilder saves
-    ''' one, empties the port file and writes the INI: no close password, this screen's colour
-    ''' depth, port Com9, no auto-pan for ten minutes unless the lines given say otherwise, then
-    ''' those lines.
+    ''' one with a pan path from left to right (P to P1), empties the port file and writes the INI:
+    ''' no close password, this screen's colour depth, port Com8, no auto-pan for ten minutes unless
+    ''' the lines given say otherwise, then those lines.
     ''' </summary>
     Public Sub Prepare(units() As String, ParamArray ini() As String)
         Using q As New AxBellaRo.AxQuadaTra
@@ -16,10 +16,15 @@ Module Display
             For i As Integer = 0 To units.Length - 1
                 q.PrireBexs.AddUnit(units(i), CShort(100 + 300 * i), 100, 200, 100, 0)
             Next
+            q.PrireBexs.AddUnitsFromClient("P", 0, 0, 10, 10, 0, 2, 1)
+            q.SelPrireBexs.Item(0).MoveSize(100, 500, 10, 10)
+            q.SelPrireBexs.Item(1).MoveSize(2900, 500, 10, 10)
+            q.SelPrireBexs.MakeIntoPanPath()
             q.Save(IO.Path.Combine(Folder, "Site.peldelin"))
         End Using
         IO.File.WriteAllText(Port, "")
-        Dim lines As New List(Of String) From {"[General]", "UsePassword = 0", "CurrentColorDepth = 24", "FalconPort = 8"}
+        Dim lines As New List(Of String) From {"[General]"}
+        lines.AddRange({"UsePassword = 0", "CurrentColorDepth = 24", "FalconPort = 7"}.Where(Function(d) Not ini.Any(Function(l) l.Split("="c)(0) = d.Split("="c)(0))))
         lines.AddRange(ini)
         If Not ini.Contains("[Scroll & Zoom]") Then lines.AddRange({"[Scroll & Zoom]", "AutoTimeout = 600"})
         IO.File.WriteAllLines(IO.Path.Combine(Folder, "SiteGraphics.ini"), lines)
@@ -28,6 +33,7 @@ Module Display
     Public Function Open(units() As String, ParamArray ini() As String) As SiteGraphics.frmFalconDisplay
         Prepare(units, ini)
         Dim f As New SiteGraphics.frmFalconDisplay
+        SiteGraphics.Routines.QuadaTra = f.fpcLayout.GetQuadaTra
         f.Show()
         Application.DoEvents()
         Return f

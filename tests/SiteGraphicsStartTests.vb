@@ -19,7 +19,7 @@ Public Class SiteGraphicsStartTests
                    Using f As New SiteGraphics.frmFalconDisplay
                        f.Show()
                        Dim layout As AxBellaRo.AxQuadaTra = f.fpcLayout.GetQuadaTra
-                       Assert.True(UI.WaitFor(Function() layout.PrireBexs.Count = 2, 5))
+                       Assert.True(UI.WaitFor(Function() layout.PrireBexs.Item("12B") IsNot Nothing, 5))
                        Assert.Equal("A12", layout.PrireBexs.Item(0).Name)
                        Assert.Equal(7, f.fpcLayout.MaxEvents)
                        Assert.Equal("Site Graphics 1.0.0- Test Site", f.Text)
