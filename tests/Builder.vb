@@ -9,6 +9,11 @@ Module Builder
     ''' <summary>Writes the INI lines given, then builds frmMain, publishes its drawing control and shows it, as Main does.</summary>
     Public Function Open(ParamArray ini() As String) As SiteBuilder.frmMain
         IO.File.WriteAllLines(InFolder("SiteBuilder.ini"), ini)
+        Return Start()
+    End Function
+
+    ''' <summary>Builds frmMain, publishes its drawing control and shows it, as Main does, with the INI as it stands.</summary>
+    Public Function Start() As SiteBuilder.frmMain
         SiteBuilder.Routines.fMainForm = New SiteBuilder.frmMain
         SiteBuilder.Routines.quadaTra = SiteBuilder.Routines.fMainForm.quadaTra0
         SiteBuilder.quadaTraRoutines.PanPercent = 0.9

@@ -1,6 +1,6 @@
 ''' <summary>SiteGraphics's display, created behind the licence check, and the panel lines that feed it.</summary>
 Module Display
-    Public ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory
+    Public ReadOnly Folder As String = Builder.Folder
     ''' <summary>The port file of FalconPort 7, "Com8", in the working folder.</summary>
     Public ReadOnly Port As String = IO.Path.Combine(Environment.CurrentDirectory, "Com8")
 

@@ -67,11 +67,7 @@ Public Class SiteBuilderFileTests
                    Assert.Equal("Opened.pti" & Title, f.Text)
                    Assert.Equal(file, f._mnuFileMRU_1.Tag)
                    Builder.Close(f)
-                   f = SiteBuilder.Routines.fMainForm
-                   SiteBuilder.Routines.fMainForm = New SiteBuilder.frmMain
-                   SiteBuilder.Routines.quadaTra = SiteBuilder.Routines.fMainForm.quadaTra0
-                   f = SiteBuilder.Routines.fMainForm
-                   f.Show()
+                   f = Builder.Start()
                    Assert.Equal(file, f._mnuFileMRU_1.Tag)
                    Assert.Equal("&1 Opened.pti", f._mnuFileMRU_1.Text)
                    f._mnuFileMRU_1.PerformClick()
@@ -189,10 +185,7 @@ Public Class SiteBuilderFileTests
                    Assert.True(Find.AllAnswered())
                    Assert.True(f.IsDisposed)
                    Assert.Contains("name=A2", IO.File.ReadAllText(file))
-                   SiteBuilder.Routines.fMainForm = New SiteBuilder.frmMain
-                   SiteBuilder.Routines.quadaTra = SiteBuilder.Routines.fMainForm.quadaTra0
-                   f = SiteBuilder.Routines.fMainForm
-                   f.Show()
+                   f = Builder.Start()
                    Assert.True(f.mnuSettingsPromptUnitNumber.Checked)
                    Assert.Equal(New Rectangle(40, 30, 900, 700), f.Bounds)
                    Assert.Equal(file, f._mnuFileMRU_1.Tag)
