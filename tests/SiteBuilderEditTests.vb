@@ -25,6 +25,7 @@ Public Class SiteBuilderEditTests
                    AnswerAddUnit("a12", "20", "10", "30", 2)
                    f.mnuAddUnit_Click(f.mnuAddUnit, EventArgs.Empty)
                    Assert.True(Find.AllAnswered())
+                   Assert.True(UI.TakesInput(f))
                    Dim unit = f.quadaTra0.PrireBexs.Item("a12")
                    Assert.Equal({30.0, 2.0}, {unit.Rotation, CDbl(unit.TextOrientation)})
                    Assert.Equal("0,0,200,100", Builder.Boxes(f.quadaTra0)("a12"))
@@ -97,6 +98,26 @@ Public Class SiteBuilderEditTests
                    f.tbtnSelect.PerformClick()
                    Input.Click(Input.Drawing(q), 450, 200)
                    Assert.Equal(1, q.SelPrireBexs.Count)
+                   Builder.Close(f)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DraggingAUnitFartherThanItsSizeMovesAndSnapsItTheWholeWay()
+        UI.Run(Sub()
+                   Dim f = Builder.Open("[General]", "SnapToGrid = 1", "SnapSize = 100")
+                   Dim q = f.quadaTra0
+                   q.PrireBexs.AddUnit("A", 0, 0, 100, 100, 0)
+                   Dim mouse = Sub(method As String, x As Integer, y As Integer)
+                                   Dim spot = Input.Spot(q, x, y)
+                                   Input.Mouse(Input.Drawing(q), method, spot.X, spot.Y)
+                               End Sub
+                   mouse("OnMouseDown", 50, 50)
+                   mouse("OnMouseMove", 200, 50)
+                   mouse("OnMouseMove", 360, 240)
+                   mouse("OnMouseUp", 360, 240)
+                   Assert.Equal("300,200,100,100", Builder.Boxes(q)("A"))
+                   Assert.Equal("A", q.SelPrireBexs.Item(0).Name)
                    Builder.Close(f)
                End Sub)
     End Sub
@@ -263,6 +284,9 @@ Public Class SiteBuilderEditTests
                    Dim found = SiteBuilder.frmFindDuplicates.DefInstance
                    Assert.True(found.Visible)
                    Assert.Equal({"A1 (2)", "C3 (2)"}, found.lstDuplicates.Items.Cast(Of String))
+                   f.quadaTra0.PrireBexs.AddUnit("B2", 0, 0, 10, 10, 0)
+                   f.mnuSettingsFindDuplicates_Click(Nothing, Nothing)
+                   Assert.Equal({"A1 (2)", "B2 (2)", "C3 (2)"}, found.lstDuplicates.Items.Cast(Of String))
                    found.Close()
                    Builder.Close(f)
                End Sub)

@@ -60,6 +60,24 @@ Public Class SiteBuilderTemplateTests
     End Sub
 
     <Fact>
+    Public Sub EscapeEndsATemplateDragBegunWhileTheDrawingHadTheFocus()
+        UI.Run(Sub()
+                   Template("Units", "Box", "T")
+                   Dim f = Builder.Open()
+                   Dim q = f.quadaTra0, tree = f.tvwTemplates
+                   Input.Drawing(q).Focus()
+                   Dim node = Group(f, "Units").Nodes(0)
+                   Input.Mouse(tree, "OnMouseDown", node.Bounds.X + 5, node.Bounds.Y + 5)
+                   Input.Mouse(tree, "OnMouseMove", node.Bounds.X + 35, node.Bounds.Y + 35)
+                   Assert.True(UI.WaitFor(Function() tree.Focused, 2))
+                   Input.PressKey(tree, Keys.Escape)
+                   Input.Mouse(tree, "OnMouseUp", q.Left + 300 - tree.Left - f.fraTemplates.Left, q.Top + 200 - tree.Top - f.fraTemplates.Top)
+                   Assert.Equal(0, q.PrireBexs.Count)
+                   Builder.Close(f)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ContextMenuDeletesAndRenamesTemplatesAndAddInsertsOne()
         UI.Run(Sub()
                    Dim file = Template("Other", "Sign", "S1")

@@ -28,6 +28,23 @@ Public Class SiteBuilderViewTests
     End Sub
 
     <Fact>
+    Public Sub BothToolbarsShowWholeAtAWideWindow()
+        UI.Run(Sub()
+                   Dim f = Builder.Open()
+                   f.Width = 1200
+                   Application.DoEvents()
+                   Dim button = f._tbToolBar_1.RectangleToScreen(f.tbtRotate.Bounds)
+                   Dim c As Control = f._tbToolBar_1
+                   Do Until c Is Nothing
+                       Assert.True(c.RectangleToScreen(c.ClientRectangle).Contains(button), c.Name)
+                       c = c.Parent
+                   Loop
+                   Assert.True(button.Bottom <= f.pnlMain.RectangleToScreen(f.pnlMain.ClientRectangle).Top)
+                   Builder.Close(f)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ZoomOneToOneFitsThePageInTheView()
         UI.Run(Sub()
                    Dim f = Builder.Open()

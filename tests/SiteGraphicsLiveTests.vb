@@ -51,7 +51,9 @@ Public Class SiteGraphicsLiveTests
                    Dim f As New SiteGraphics.frmFalconDisplay
                    f.fpcLayout.DebugMode = True
                    f.DebugMode = True
+                   f.Text = f.Text & " (Debug)"
                    f.Show()
+                   Assert.EndsWith(" (Debug)", f.Text)
                    Display.Feed("TIME 10:15:00", "XT 1 999")
                    Assert.True(UI.WaitFor(Function() Display.Log(f).Contains("Update Unit State - 999 doesn't exist")))
                    Assert.Contains("Update Time: 10:15:00", Display.Log(f))

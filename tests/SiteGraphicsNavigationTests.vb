@@ -13,7 +13,7 @@ Public Class SiteGraphicsNavigationTests
                    Assert.Equal({250.0, 1.0}, {q.ZoomLevel, If(layout.cmdTogglePan.Text = "&Stop", 1.0, 0.0)})
                    Dim start = Centre(q).X
                    Assert.True(UI.WaitFor(Function() Centre(q).X > start + 20, 5))
-                   For Each activity As Action In {Sub() layout.cmdPanLeft.PerformClick(), Sub() layout.cmdZoomIn.PerformClick(), Sub() Input.Click(Input.Drawing(q), 5, 5), Sub() Display.Feed("GRAPHICS A 0012 @ 16")}
+                   For Each activity As Action In {Sub() layout.cmdPanLeft.PerformClick(), Sub() layout.cmdZoomIn.PerformClick(), Sub() Input.Click(Input.Drawing(q), 5, 5), Sub() Input.Type(f, "x"c), Sub() Display.Feed("GRAPHICS A 0012 @ 16")}
                        Assert.True(UI.WaitFor(Function() q.Panning.IsPanning, 5))
                        activity()
                        Assert.True(UI.WaitFor(Function() Not q.Panning.IsPanning, 5))
@@ -36,19 +36,19 @@ Public Class SiteGraphicsNavigationTests
                    Dim before = Centre(q)
                    layout.cmdPanRight.PerformClick()
                    Assert.InRange(Centre(q).X - before.X, q.Width * 0.15 * 100 / q.ZoomLevel - 2, q.Width * 0.15 * 100 / q.ZoomLevel + 2)
-                   Input.PressKey(layout, Keys.Left)
+                   Input.PressKey(f, Keys.Left)
                    Assert.InRange(Centre(q).X, before.X - 2, before.X + 2)
                    layout.cmdPanDown.PerformClick()
-                   Input.PressKey(layout, Keys.Up)
+                   Input.PressKey(f, Keys.Up)
                    Assert.InRange(Centre(q).Y, before.Y - 2, before.Y + 2)
                    Dim zoom = q.ZoomLevel
                    layout.cmdZoomIn.PerformClick()
                    Assert.Equal(zoom * 1.25, q.ZoomLevel, 3)
-                   Input.Type(layout, "-"c)
-                   Input.Type(layout, "-"c)
+                   Input.Type(f, "-"c)
+                   Input.Type(f, "-"c)
                    Assert.Equal(zoom / 1.25, q.ZoomLevel, 3)
                    layout.cmdZoomOut.PerformClick()
-                   Input.Type(layout, "+"c)
+                   Input.Type(f, "+"c)
                    layout.cmdZoom1to1.PerformClick()
                    Assert.True(q.ViewWidth >= q.PageWidth AndAlso q.ViewHeight >= q.PageHeight)
                    Display.Close(f)

@@ -44,6 +44,11 @@ Module UI
         Loop
         Return condition()
     End Function
+
+    ''' <summary>True when the window takes mouse and keys, as Mono's window system has it (a modal dialog turns it off).</summary>
+    Public Function TakesInput(f As Form) As Boolean
+        Return CBool(GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("IsEnabled", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {f.Handle}))
+    End Function
 End Module
 
 ''' <summary>

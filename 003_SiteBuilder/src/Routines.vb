@@ -85,8 +85,9 @@ Module Routines
         Dim sArray() As String
 
         frmSplash.DefInstance.Show()
-        ' Refresh paints the splash at once, because the message loop has not started yet.
+        ' Refresh and DoEvents paint the splash at once, because the message loop has not started yet.
         frmSplash.DefInstance.Refresh()
+        Application.DoEvents()
 
         fMainForm = New frmMain
 

@@ -172,7 +172,7 @@ Friend Class frmAddUnit
         Me.Tag = fOK
         ' If the unit number is rejected, Tag becomes False but the form stays open for
         ' correction.
-        If fOK Then Me.Hide()
+        If fOK Then Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 
     Private Sub frmAddUnit_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load

@@ -9,14 +9,32 @@ Friend Class frmFindDuplicates
 
     Private Shared m_vb6FormDefInstance As frmFindDuplicates
 
-    Friend WithEvents lstDuplicates As New ListBox With {.Dock = DockStyle.Fill, .IntegralHeight = False}
+    Friend WithEvents lstDuplicates As System.Windows.Forms.ListBox
 
     Public Sub New()
         MyBase.New()
-        Text = "Find Duplicates"
-        ClientSize = New Size(240, 300)
-        ShowInTaskbar = False
-        Controls.Add(lstDuplicates)
+        InitializeComponent()
+    End Sub
+
+    Private Sub InitializeComponent()
+        Me.lstDuplicates = New System.Windows.Forms.ListBox
+        Me.SuspendLayout()
+        '
+        'lstDuplicates
+        '
+        Me.lstDuplicates.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lstDuplicates.IntegralHeight = False
+        Me.lstDuplicates.Name = "lstDuplicates"
+        '
+        'frmFindDuplicates
+        '
+        Me.ClientSize = New System.Drawing.Size(240, 300)
+        Me.Controls.Add(Me.lstDuplicates)
+        Me.Name = "frmFindDuplicates"
+        Me.ShowInTaskbar = False
+        Me.Text = "Find Duplicates"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
     End Sub
 
     Public Shared Property DefInstance() As frmFindDuplicates
@@ -31,7 +49,11 @@ Friend Class frmFindDuplicates
         End Set
     End Property
 
-    Private Sub frmFindDuplicates_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    ''' <summary>
+    ''' Fills the list from the drawing as it is now; Settings > Find Duplicates calls it each time
+    ''' it shows the form, which may be open already.
+    ''' </summary>
+    Public Sub ListDuplicates()
         Dim counts As New Dictionary(Of String, Integer)(StringComparer.OrdinalIgnoreCase)
         Dim i As Integer
         Dim strName As String

@@ -355,6 +355,7 @@ Bye2:
   End Sub
 
   Public Sub mnuSettingsFindDuplicates_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSettingsFindDuplicates.Click
+    frmFindDuplicates.DefInstance.ListDuplicates()
     ShowForm(frmFindDuplicates.DefInstance, 0, Me)
   End Sub
 

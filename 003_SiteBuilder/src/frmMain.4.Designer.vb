@@ -310,7 +310,7 @@ Partial Class frmMain
         '
         '_tbToolBar_0
         '
-        Me._tbToolBar_0.Dock = System.Windows.Forms.DockStyle.None
+        Me._tbToolBar_0.Dock = System.Windows.Forms.DockStyle.Top
         Me._tbToolBar_0.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tbtnNew, Me.tbtnOpen, Me.tbtnSave, Me.ToolStripSeparator14, Me.tbtnPrint, Me.tbtnPrintWindow, Me.ToolStripSeparator15, Me.tbtnFind, Me.tbtnCenterOn, Me.tbtnZoomAndCenterOn, Me.ToolStripSeparator16, Me.tbtnDelete, Me.ToolStripSeparator17, Me.tbtnZoomIn, Me.tbtnZoomOut, Me.tbtnZoomWindow, Me.tbtnZoom1To1, Me.ToolStripSeparator18, Me.tbtnPanUp, Me.tbtnPanLeft, Me.tbtnPanRight, Me.tbtnPanDown})
         Me._tbToolBar_0.Location = New System.Drawing.Point(3, 24)
         Me._tbToolBar_0.Name = "_tbToolBar_0"
@@ -532,7 +532,7 @@ Partial Class frmMain
         '
         '_tbToolBar_1
         '
-        Me._tbToolBar_1.Dock = System.Windows.Forms.DockStyle.None
+        Me._tbToolBar_1.Dock = System.Windows.Forms.DockStyle.Top
         Me._tbToolBar_1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tbtnAddUnit, Me.tbtnAddUnits, Me.tbtnAddFromTemplate, Me.ToolStripSeparator19, Me.tbtnSelect, Me.tbtnDrawLine, Me.tbtnDrawPolygon, Me.tbtnDrawPolyline, Me.tbtnDrawRectangle, Me.tbtnDrawRoundedRectangle, Me.tbtnDrawOval, Me.ToolStripSeparator20, Me.tbtnBringToFront, Me.tbtnSendToBack, Me.tbtnMoveForward, Me.tbtnMoveBackward, Me.ToolStripSeparator21, Me.tbtnAlignLeftToRight, Me.tbtnAlignTopToBottom, Me.ToolStripSeparator22, Me.tbtnAlignLeft, Me.tbtnAlignRight, Me.tbtnAlignTop, Me.tbtnAlignBottom, Me.ToolStripSeparator23, Me.tbtRotate})
         Me._tbToolBar_1.Location = New System.Drawing.Point(3, 49)
         Me._tbToolBar_1.Name = "_tbToolBar_1"
@@ -801,15 +801,9 @@ Partial Class frmMain
         Me.tbToolStrip.Size = New System.Drawing.Size(597, 76)
         Me.tbToolStrip.TabIndex = 5
         '
-        'tbToolStrip.TopToolStripPanel
-        '
-        Me.tbToolStrip.TopToolStripPanel.Controls.Add(Me.MainMenu1)
-        Me.tbToolStrip.TopToolStripPanel.Controls.Add(Me._tbToolBar_0)
-        Me.tbToolStrip.TopToolStripPanel.Controls.Add(Me._tbToolBar_1)
-        '
         'MainMenu1
         '
-        Me.MainMenu1.Dock = System.Windows.Forms.DockStyle.None
+        Me.MainMenu1.Dock = System.Windows.Forms.DockStyle.Top
         Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile, Me.mnuEdit, Me.mnuView, Me.mnuAdd, Me.mnuDraw, Me.mnuSettings, Me.mnuHelp})
         Me.MainMenu1.Location = New System.Drawing.Point(0, 0)
         Me.MainMenu1.Name = "MainMenu1"
@@ -1331,7 +1325,9 @@ Partial Class frmMain
         Me.ClientSize = New System.Drawing.Size(597, 484)
         Me.Controls.Add(Me.pnlMain)
         Me.Controls.Add(Me.sbStatusBar)
-        Me.Controls.Add(Me.tbToolStrip)
+        Me.Controls.Add(Me._tbToolBar_1)
+        Me.Controls.Add(Me._tbToolBar_0)
+        Me.Controls.Add(Me.MainMenu1)
         Me.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.KeyPreview = True
         Me.Location = New System.Drawing.Point(11, 57)

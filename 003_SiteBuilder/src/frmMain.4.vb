@@ -123,6 +123,8 @@ Cancel_Click:
 			' continues with this same button, and BeginDrag measures the movement from this
 			' point.
 			m_iButton = eventArgs.Button
+			' The tree takes the keys, so that Escape can end the drag.
+			tvwTemplates.Focus()
 			GetCursorPos(m_ptBtnDown)
 			m_nodDrag = tvwTemplates.GetNodeAt(New Point(eventArgs.X, eventArgs.Y))
 			tvwTemplates.SelectedNode = m_nodDrag

@@ -1164,7 +1164,7 @@ Error_:
     ''' While auto-panning, any key only stops the pan; otherwise a key counts as activity and
     ''' restarts the idle countdown.
     ''' </summary>
-    Private Sub ctlLayout_KeyDown(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Public Sub ctlLayout_KeyDown(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
 
@@ -1176,7 +1176,7 @@ Error_:
         End If
     End Sub
 	
-    Private Sub ctlLayout_KeyUp(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
+    Public Sub ctlLayout_KeyUp(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
 
@@ -1208,7 +1208,7 @@ Error_:
     ''' The + and - keys zoom in and out when not panning. Only those two keys are marked Handled;
     ''' every other key passes on.
     ''' </summary>
-    Private Sub ctlLayout_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
+    Public Sub ctlLayout_KeyPress(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
 
         If QuadaTra.Panning.IsPanning Then

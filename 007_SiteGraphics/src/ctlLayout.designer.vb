@@ -206,7 +206,7 @@ Partial Class ctlLayout
         Me.cmdGo.Enabled = False
         Me.cmdGo.Location = New System.Drawing.Point(528, 384)
         Me.cmdGo.Name = "cmdGo"
-        Me.cmdGo.Size = New System.Drawing.Size(42, 20)
+        Me.cmdGo.Size = New System.Drawing.Size(42, 22)
         Me.cmdGo.TabIndex = 23
         Me.cmdGo.Text = "Go"
         Me.cmdGo.UseVisualStyleBackColor = True
@@ -216,7 +216,7 @@ Partial Class ctlLayout
         '
         Me.cmdFind.Location = New System.Drawing.Point(560, 384)
         Me.cmdFind.Name = "cmdFind"
-        Me.cmdFind.Size = New System.Drawing.Size(42, 20)
+        Me.cmdFind.Size = New System.Drawing.Size(42, 22)
         Me.cmdFind.TabIndex = 26
         Me.cmdFind.Text = "Find"
         Me.cmdFind.UseVisualStyleBackColor = True
@@ -226,7 +226,7 @@ Partial Class ctlLayout
         '
         Me.cmdTogglePan.Location = New System.Drawing.Point(592, 384)
         Me.cmdTogglePan.Name = "cmdTogglePan"
-        Me.cmdTogglePan.Size = New System.Drawing.Size(50, 20)
+        Me.cmdTogglePan.Size = New System.Drawing.Size(50, 22)
         Me.cmdTogglePan.TabIndex = 24
         Me.cmdTogglePan.Text = "&Start"
         Me.cmdTogglePan.UseVisualStyleBackColor = True
@@ -235,7 +235,7 @@ Partial Class ctlLayout
         '
         Me.cmdConfig.Location = New System.Drawing.Point(632, 384)
         Me.cmdConfig.Name = "cmdConfig"
-        Me.cmdConfig.Size = New System.Drawing.Size(50, 20)
+        Me.cmdConfig.Size = New System.Drawing.Size(50, 22)
         Me.cmdConfig.TabIndex = 22
         Me.cmdConfig.Text = "&Config"
         Me.cmdConfig.UseVisualStyleBackColor = True
@@ -244,7 +244,7 @@ Partial Class ctlLayout
         '
         Me.cmdTogglePanel.Location = New System.Drawing.Point(672, 384)
         Me.cmdTogglePanel.Name = "cmdTogglePanel"
-        Me.cmdTogglePanel.Size = New System.Drawing.Size(50, 20)
+        Me.cmdTogglePanel.Size = New System.Drawing.Size(50, 22)
         Me.cmdTogglePanel.TabIndex = 21
         Me.cmdTogglePanel.Text = "&Hide"
         Me.cmdTogglePanel.UseVisualStyleBackColor = True

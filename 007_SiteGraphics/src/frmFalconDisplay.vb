@@ -177,6 +177,16 @@ Partial Friend Class frmFalconDisplay
 		End If
 		
 		If KeyAscii = 0 Then eventArgs.Handled = True
+		' The focus is always in a control inside the layout, so the form hands on what it previews.
+		fpcLayout.ctlLayout_KeyPress(eventSender, eventArgs)
+	End Sub
+	
+	Private Sub frmFalconDisplay_KeyDown(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+		fpcLayout.ctlLayout_KeyDown(eventSender, eventArgs)
+	End Sub
+	
+	Private Sub frmFalconDisplay_KeyUp(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
+		fpcLayout.ctlLayout_KeyUp(eventSender, eventArgs)
 	End Sub
 	
 	Private Sub frmFalconDisplay_Load(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -280,8 +290,9 @@ System.Reflection.Assembly.GetExecutingAssembly.GetName.Name)
 			fpcLayout.lblOpenCaption = .GetString("Open", "Open")
 			fpcLayout.lblAlarmCaption = .GetString("AlarmTripped", "Alarm")
 			' The title is "Site Graphics", then the first three parts of the version number, then
-			' FormCaption.
+			' FormCaption, and " (Debug)" in debug mode.
 			Text = "Site Graphics " & My.Application.Info.Version.ToString(3) & .GetString("FormCaption", " - Northwind Controls")
+			If DebugMode Then Text = Text & " (Debug)"
 		End With
 		
 		INIFile = Nothing
