@@ -13,7 +13,6 @@ using System.Windows.Forms;
 public class AxHost : Control, ISupportInitialize
 {
     private readonly object ocx;
-    private AboutBoxDelegate aboutBoxDelegate;
 
     public delegate void AboutBoxDelegate();
 
@@ -63,7 +62,7 @@ public class AxHost : Control, ISupportInitialize
         CreateSink();
     }
 
-    protected void SetAboutBoxDelegate(AboutBoxDelegate d) { aboutBoxDelegate = d; }
+    protected void SetAboutBoxDelegate(AboutBoxDelegate d) { }
 
     protected virtual void AttachInterfaces() { }
 

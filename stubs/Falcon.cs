@@ -1,7 +1,8 @@
 // Stand-in for the Falcon panel communications control (FALCONLib, an ActiveX serial link to the
 // access-control panel). There is no panel here: Open() reads the file named by Port (a plain file
-// or a FIFO in the working folder, such as "Com2") line by line as lines arrive, and raises one
-// event per line on the thread that called Open, in this format:
+// or a FIFO in the working folder, such as "Com2") line by line as lines arrive after it opens, as
+// a serial link does (a plain file from where it ends at Open), and raises one event per line on
+// the thread that called Open, in this format:
 //   TEXT <event text>                          UpdateText        TEXT 12,DOOR OPEN
 //   GRAPHICS <section> <unit> <letter> <flags> UpdateGraphics    GRAPHICS A 0012 @ 17
 //   XT <flags> <unit id>                       UpdateGraphicsXT  XT 17 A12
@@ -34,21 +35,25 @@ namespace Stubs
         public short Open()
         {
             string port = Port;
-            new Thread(() => Read(port)) { IsBackground = true }.Start();
+            long start = File.Exists(port) ? new FileInfo(port).Length : 0;
+            new Thread(() => Read(port, start)) { IsBackground = true }.Start();
             timer = new System.Windows.Forms.Timer { Interval = 50 };
             timer.Tick += (s, e) => { while (lines.TryDequeue(out string line)) Raise(line); };
             timer.Start();
             return (short)(File.Exists(port) ? -1 : 0);
         }
 
-        private void Read(string port)
+        private void Read(string port, long start)
         {
             while (!closed && !File.Exists(port))
                 Thread.Sleep(200);
             if (closed)
                 return;
-            using (StreamReader reader = new StreamReader(new FileStream(port, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)))
+            using (FileStream stream = new FileStream(port, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+            using (StreamReader reader = new StreamReader(stream))
             {
+                if (stream.CanSeek)
+                    stream.Seek(start, SeekOrigin.Begin);
                 string pending = "";
                 char[] buffer = new char[4096];
                 while (!closed)

@@ -82,21 +82,10 @@ static int screen_value(const char *fn)
 
 /* ---- user32 ---- */
 
-typedef struct { int left, top, right, bottom; } RECT;
-
 int GetFocus(void) { return 0; }
-int GetDesktopWindow(void) { return 1; }
 int GetDC(int hwnd) { return 1; }
 int GetWindowDC(int hwnd) { return 1; }
 int ReleaseDC(int hwnd, int hdc) { return 1; }
-
-int GetClientRect(int hwnd, RECT *r)
-{
-    r->left = r->top = 0;
-    r->right = screen_value("XDisplayWidth");
-    r->bottom = screen_value("XDisplayHeight");
-    return 1;
-}
 
 /* ---- gdi32 ---- */
 
@@ -112,13 +101,4 @@ int GetDeviceCaps(int hdc, int index)
     case LOGPIXELSX: case LOGPIXELSY: return 96;
     }
     return 0;
-}
-
-/* The system font's metrics at 96 pixels per inch: height, ascent, descent, internal and external
- * leading, average and largest character width, weight. */
-int GetTextMetricsA(int hdc, short *tm)
-{
-    static const short metrics[8] = { 16, 13, 3, 3, 0, 7, 14, 400 };
-    memcpy(tm, metrics, sizeof metrics);
-    return 1;
 }

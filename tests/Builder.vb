@@ -12,7 +12,11 @@ Module Builder
         Return Start()
     End Function
 
-    ''' <summary>Builds frmMain, publishes its drawing control and shows it, as Main does, with the INI as it stands.</summary>
+    ''' <summary>
+    ''' Builds frmMain, publishes its drawing control and shows it, with the INI as it stands. It
+    ''' repeats the joins that Routines.Main makes (fMainForm, quadaTra, PanPercent, SlidePan,
+    ''' ZoomMultiplier): a change there must be mirrored here.
+    ''' </summary>
     Public Function Start() As SiteBuilder.frmMain
         SiteBuilder.Routines.fMainForm = New SiteBuilder.frmMain
         SiteBuilder.Routines.quadaTra = SiteBuilder.Routines.fMainForm.quadaTra0

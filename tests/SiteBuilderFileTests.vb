@@ -5,19 +5,13 @@ Public Class SiteBuilderFileTests
     <Fact>
     Public Sub PasswordAtStartAdmitsOnlyThePasswordSet()
         UI.Run(Sub()
-                   Find.WhenShown(Of SiteBuilder.frmLogin)(Sub(login)
-                                                               login.txtPassword.Text = "secret"
-                                                               login.cmdOK.PerformClick()
-                                                           End Sub)
+                   Find.Login("secret")
                    Dim f = Builder.Open("[General]", "UsePassword = 1", "Password = secret")
                    Assert.True(Find.AllAnswered())
                    Assert.True(f.Visible)
                    Builder.Close(f)
                    ' A wrong password fails the check, on which frmMain_Load ends the program.
-                   Find.WhenShown(Of SiteBuilder.frmLogin)(Sub(login)
-                                                               login.txtPassword.Text = "guess"
-                                                               login.cmdOK.PerformClick()
-                                                           End Sub)
+                   Find.Login("guess")
                    Assert.False(SiteBuilder.modSharedRoutines.VerifyPassword("secret"))
                    Assert.True(Find.AllAnswered())
                End Sub)
@@ -199,15 +193,19 @@ Public Class SiteBuilderFileTests
     End Sub
 
     <Fact>
-    Public Sub PrintWritesThePrintoutAndPrintWindowPicksItsTool()
+    Public Sub PrintWritesThePrintoutAndPrintWindowPrintsTheBoxDragged()
         UI.Run(Sub()
                    Dim printout = IO.Path.Combine(Environment.CurrentDirectory, "Printout.png")
                    IO.File.Delete(printout)
                    Dim f = Builder.Open()
                    f.mnuFilePrint_Click(f.mnuFilePrint, EventArgs.Empty)
                    Assert.True(IO.File.Exists(printout))
+                   IO.File.Delete(printout)
                    f.mnuFilePrintWindow_Click(f.mnuFilePrintWindow, EventArgs.Empty)
-                   Assert.Equal(BellaRo.TOOL_STATE.TOOL_PRINTWINDOW, f.quadaTra0.DrawShape)
+                   Input.Drag(Input.Drawing(f.quadaTra0), 10, 20, 110, 70)
+                   Using page As New Bitmap(printout)
+                       Assert.Equal(New Size(100, 50), page.Size)
+                   End Using
                    Builder.Close(f)
                End Sub)
     End Sub

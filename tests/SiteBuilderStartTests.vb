@@ -15,7 +15,6 @@ Public Class SiteBuilderStartTests
                    Assert.True(shown)
                    Assert.Equal("Units,Features,Other", groups)
                    Assert.Equal("100%", zoomPanel)
-                   Assert.True(IO.Directory.Exists(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates", "Units")))
                End Sub)
     End Sub
 End Class

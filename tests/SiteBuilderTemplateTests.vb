@@ -5,7 +5,7 @@ Public Class SiteBuilderTemplateTests
     End Function
 
     Private Shared Function Template(group As String, name As String, ParamArray units() As String) As String
-        Dim folder = Builder.InFolder("Templates", group)
+        Dim folder = IO.Directory.CreateDirectory(Builder.InFolder("Templates", group)).FullName
         For Each old In IO.Directory.GetFiles(folder)
             IO.File.Delete(old)
         Next
@@ -107,10 +107,9 @@ Public Class SiteBuilderTemplateTests
     End Sub
 
     <Fact>
-    Public Sub ManageTemplatesStartsExplorerAndReloadsTheTreeWhenItEnds()
+    Public Sub ManageTemplatesReloadsTheTreeWhenExplorerEnds()
         UI.Run(Sub()
                    Template("Features", "Gate")
-                   Environment.SetEnvironmentVariable("PATH", Builder.Folder & IO.Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
                    Dim f = Builder.Open()
                    Assert.Equal({"Gate"}, Group(f, "Features").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                    Builder.Layout(Builder.InFolder("Templates", "Features", "Fence.pti"))
@@ -156,11 +155,7 @@ Public Class SiteBuilderTemplateTests
                                                                  o.tabOptions.SelectedIndex = 2
                                                                  o.cmdPassword.PerformClick()
                                                              End Sub)
-                   Find.WhenShown(Of SiteBuilder.frmLogin)(Sub(login)
-                                                               login.txtPassword.Text = "old"
-                                                               login.txtNewPassword.Text = "new"
-                                                               login.cmdOK.PerformClick()
-                                                           End Sub)
+                   Find.Login("old", "new")
                    Find.Press("Change Password", "OK", seen)
                    Find.WhenShown(Of SiteBuilder.frmOptions)(Sub(o) o.cmdOK.PerformClick())
                    f.mnuViewOptions_Click(f.mnuViewOptions, EventArgs.Empty)

@@ -136,9 +136,9 @@ Public Class SiteGraphicsEventTests
 
     <Fact>
     Public Sub OutputEventNamesTheRelayAndItsCause()
-        Assert.Equal("11,Relay Activated     Ch:3", New SiteGraphics.OutputEvent(Values("eventtype", 1, "channel", 3)).Text())
+        Assert.Equal("11,Relay Activated     Ch:3", New SiteGraphics.OutputEvent(Values("eventtype", SiteGraphics.OutputEventTypes.relayOnByHost, "channel", 3)).Text())
         Assert.Equal("11,Relay on by Alarm   Ch:3 Alarm Zone:2", New SiteGraphics.OutputEvent(Values("eventtype", SiteGraphics.OutputEventTypes.relayOnByAlarm, "channel", 3, "alarmarea", 2)).Text())
-        Assert.Equal("11,Global Alarm Off", New SiteGraphics.OutputEvent(Values("eventtype", 24)).Text())
+        Assert.Equal("11,Global Alarm Off", New SiteGraphics.OutputEvent(Values("eventtype", SiteGraphics.OutputEventTypes.alarmGlobalOff)).Text())
         Assert.Equal("12,Unrecognized Output Event: 25", New SiteGraphics.OutputEvent(Values("eventtype", 25)).Text())
     End Sub
 

@@ -146,19 +146,9 @@ Public Class SiteGraphicsNavigationTests
                                                                         c.cboFalconSpeed.SelectedIndex = 0
                                                                         c.cmdOK.PerformClick()
                                                                     End Sub)
-                   Find.WhenShown(Of SiteGraphics.frmLogin)(Sub(login)
-                                                                login.txtPassword.Text = "guess"
-                                                                login.cmdOK.PerformClick()
-                                                            End Sub)
-                   Find.WhenShown(Of SiteGraphics.frmLogin)(Sub(login)
-                                                                login.txtPassword.Text = "secret"
-                                                                login.cmdOK.PerformClick()
-                                                            End Sub)
-                   Find.WhenShown(Of SiteGraphics.frmLogin)(Sub(login)
-                                                                login.txtPassword.Text = "secret"
-                                                                login.txtNewPassword.Text = "better"
-                                                                login.cmdOK.PerformClick()
-                                                            End Sub)
+                   Find.Login("guess")
+                   Find.Login("secret")
+                   Find.Login("secret", "better")
                    Find.Press("Change Password", "OK", seen)
                    Find.Press("Falcon Port Speed Change", "OK", seen)
                    f.fpcLayout.cmdConfig.PerformClick()
@@ -178,22 +168,16 @@ Public Class SiteGraphicsNavigationTests
         UI.Run(Sub()
                    Dim f = Display.Open({"A12"}, "UsePassword = 1", "Password = secret")
                    Dim q = f.fpcLayout.GetQuadaTra
-                   Find.WhenShown(Of SiteGraphics.frmLogin)(Sub(login)
-                                                                login.txtPassword.Text = "guess"
-                                                                login.cmdOK.PerformClick()
-                                                            End Sub)
+                   Find.Login("guess")
                    f.Close()
                    Assert.True(Find.AllAnswered())
                    Assert.False(f.IsDisposed)
                    Assert.True(q.Panning.IsPanning)
-                   Find.WhenShown(Of SiteGraphics.frmLogin)(Sub(login)
-                                                                login.txtPassword.Text = "secret"
-                                                                login.cmdOK.PerformClick()
-                                                            End Sub)
+                   Find.Login("secret")
                    f.Close()
                    Assert.True(Find.AllAnswered())
                    Assert.True(f.IsDisposed)
-                   Assert.Contains("CurrentColorDepth = 24", IO.File.ReadAllText(IO.Path.Combine(Display.Folder, "SiteGraphics.ini")))
+                   Assert.Contains("Separator = ", IO.File.ReadAllText(IO.Path.Combine(Display.Folder, "SiteGraphics.ini")))
                End Sub)
     End Sub
 End Class

@@ -114,6 +114,15 @@ Module Find
                            End Sub, Function(f) f.Text = title AndAlso f.Controls.OfType(Of TextBox).Any())
     End Sub
 
+    ''' <summary>Types the password, and the new one where asked, into either program's login dialog and presses OK.</summary>
+    Public Sub Login(password As String, Optional newPassword As String = "")
+        WhenShown(Of Form)(Sub(f)
+                               f.Controls("txtPassword").Text = password
+                               f.Controls("txtNewPassword").Text = newPassword
+                               Click(f, "OK")
+                           End Sub, Function(f) f.GetType().Name = "frmLogin")
+    End Sub
+
     ''' <summary>Presses the button of the message box with this title, keeping its message in seen.</summary>
     Public Sub Press(title As String, button As String, Optional seen As List(Of String) = Nothing)
         WhenShown(Of Form)(Sub(f)

@@ -1,10 +1,10 @@
 Option Strict Off
 Option Explicit On
 ''' <summary>
-''' Reads and writes the keys of one section of the program's settings. With UseWinINI False the
-''' settings are the program's own INI file, GetPath\EXEName.ini; with True, WIN.INI in the Windows
-''' folder. Every call reads the file afresh through INIFile, and every Put writes it back at once,
-''' so several of these objects can share one file. A missing file or key gives the default.
+''' Reads and writes the keys of one section of the program's settings, the program's own INI file
+''' GetPath\EXEName.ini (every caller sets UseWinINI False). Every call reads the file afresh
+''' through INIFile, and every Put writes it back at once, so several of these objects can share
+''' one file. A missing file or key gives the default.
 ''' </summary>
 Friend Class clsIniFile
 
@@ -14,7 +14,6 @@ Friend Class clsIniFile
 
     Private ReadOnly Property FileName() As String
         Get
-            If UseWinINI Then Return System.IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Windows), "WIN.INI")
             Return Compatibility.VB6.Support.GetPath() & "\" & Compatibility.VB6.Support.GetEXEName() & ".ini"
         End Get
     End Property

@@ -17,10 +17,17 @@ Friend Class clsRegistry
         Using key As Microsoft.Win32.RegistryKey = root.CreateSubKey(ProgId)
             key.SetValue("", Description)
             Using icon As Microsoft.Win32.RegistryKey = key.CreateSubKey("DefaultIcon")
-                icon.SetValue("", If(IconPath = "", ExePath, IconPath) & "," & IconIndex)
+                If IconPath = "" Then IconPath = ExePath
+                icon.SetValue("", IconPath & "," & IconIndex)
             End Using
             Using shell As Microsoft.Win32.RegistryKey = key.CreateSubKey("shell")
-                shell.SetValue("", If(PrintDefault, "print", If(NewDefault, "new", "open")))
+                Dim strDefault As String = "open"
+                If PrintDefault Then
+                    strDefault = "print"
+                ElseIf NewDefault Then
+                    strDefault = "new"
+                End If
+                shell.SetValue("", strDefault)
                 AddVerb(shell, "open", OpenText, """" & ExePath & """ ""%1""")
                 AddVerb(shell, "print", PrintText, """" & ExePath & """ /p ""%1""")
                 AddVerb(shell, "new", NewText, """" & ExePath & """ /n")

@@ -9,15 +9,40 @@ Friend Class frmFileDialogExtras
 
     Private Shared m_vb6FormDefInstance As frmFileDialogExtras
 
-    Public WithEvents fraPreview As New GroupBox With {.Text = "Preview", .Dock = DockStyle.Fill}
-    Public WithEvents quadaTraPreview As New AxBellaRo.AxQuadaTra With {.Dock = DockStyle.Fill}
+    Public WithEvents fraPreview As System.Windows.Forms.GroupBox
+    Public WithEvents quadaTraPreview As AxBellaRo.AxQuadaTra
 
     Public Sub New()
         MyBase.New()
-        Text = "Preview"
-        ClientSize = New Size(260, 260)
-        fraPreview.Controls.Add(quadaTraPreview)
-        Controls.Add(fraPreview)
+        InitializeComponent()
+    End Sub
+
+    Private Sub InitializeComponent()
+        Me.fraPreview = New System.Windows.Forms.GroupBox
+        Me.quadaTraPreview = New AxBellaRo.AxQuadaTra
+        Me.fraPreview.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'fraPreview
+        '
+        Me.fraPreview.Controls.Add(Me.quadaTraPreview)
+        Me.fraPreview.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.fraPreview.Name = "fraPreview"
+        Me.fraPreview.Text = "Preview"
+        '
+        'quadaTraPreview
+        '
+        Me.quadaTraPreview.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.quadaTraPreview.Name = "quadaTraPreview"
+        '
+        'frmFileDialogExtras
+        '
+        Me.ClientSize = New System.Drawing.Size(260, 260)
+        Me.Controls.Add(Me.fraPreview)
+        Me.Name = "frmFileDialogExtras"
+        Me.Text = "Preview"
+        Me.fraPreview.ResumeLayout(False)
+        Me.ResumeLayout(False)
     End Sub
 
     Public Shared Property DefInstance() As frmFileDialogExtras

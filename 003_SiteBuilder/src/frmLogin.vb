@@ -15,24 +15,86 @@ Friend Class frmLogin
     Public fValidPassword As Boolean
     Public strNewPassword As String = ""
 
-    Friend WithEvents lblPassword As New Label With {.Text = "Password:", .Location = New Point(12, 15), .AutoSize = True}
-    Friend WithEvents txtPassword As New TextBox With {.PasswordChar = "*"c, .Location = New Point(110, 12), .Width = 160}
-    Friend WithEvents lblNewPassword As New Label With {.Text = "New password:", .Location = New Point(12, 45), .AutoSize = True}
-    Friend WithEvents txtNewPassword As New TextBox With {.PasswordChar = "*"c, .Location = New Point(110, 42), .Width = 160}
-    Friend WithEvents cmdOK As New Button With {.Text = "OK", .Location = New Point(114, 80)}
-    Friend WithEvents cmdCancel As New Button With {.Text = "Cancel", .Location = New Point(195, 80)}
+    Friend WithEvents lblPassword As System.Windows.Forms.Label
+    Friend WithEvents txtPassword As System.Windows.Forms.TextBox
+    Friend WithEvents lblNewPassword As System.Windows.Forms.Label
+    Friend WithEvents txtNewPassword As System.Windows.Forms.TextBox
+    Friend WithEvents cmdOK As System.Windows.Forms.Button
+    Friend WithEvents cmdCancel As System.Windows.Forms.Button
 
     Public Sub New()
         MyBase.New()
-        Text = "Login"
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        MaximizeBox = False
-        MinimizeBox = False
-        StartPosition = FormStartPosition.CenterScreen
-        ClientSize = New Size(284, 115)
-        Controls.AddRange(New Control() {lblPassword, txtPassword, lblNewPassword, txtNewPassword, cmdOK, cmdCancel})
-        AcceptButton = cmdOK
-        CancelButton = cmdCancel
+        InitializeComponent()
+    End Sub
+
+    Private Sub InitializeComponent()
+        Me.lblPassword = New System.Windows.Forms.Label
+        Me.txtPassword = New System.Windows.Forms.TextBox
+        Me.lblNewPassword = New System.Windows.Forms.Label
+        Me.txtNewPassword = New System.Windows.Forms.TextBox
+        Me.cmdOK = New System.Windows.Forms.Button
+        Me.cmdCancel = New System.Windows.Forms.Button
+        Me.SuspendLayout()
+        '
+        'lblPassword
+        '
+        Me.lblPassword.AutoSize = True
+        Me.lblPassword.Location = New System.Drawing.Point(12, 15)
+        Me.lblPassword.Name = "lblPassword"
+        Me.lblPassword.Text = "Password:"
+        '
+        'txtPassword
+        '
+        Me.txtPassword.Location = New System.Drawing.Point(110, 12)
+        Me.txtPassword.Name = "txtPassword"
+        Me.txtPassword.PasswordChar = "*"c
+        Me.txtPassword.Width = 160
+        '
+        'lblNewPassword
+        '
+        Me.lblNewPassword.AutoSize = True
+        Me.lblNewPassword.Location = New System.Drawing.Point(12, 45)
+        Me.lblNewPassword.Name = "lblNewPassword"
+        Me.lblNewPassword.Text = "New password:"
+        '
+        'txtNewPassword
+        '
+        Me.txtNewPassword.Location = New System.Drawing.Point(110, 42)
+        Me.txtNewPassword.Name = "txtNewPassword"
+        Me.txtNewPassword.PasswordChar = "*"c
+        Me.txtNewPassword.Width = 160
+        '
+        'cmdOK
+        '
+        Me.cmdOK.Location = New System.Drawing.Point(114, 80)
+        Me.cmdOK.Name = "cmdOK"
+        Me.cmdOK.Text = "OK"
+        '
+        'cmdCancel
+        '
+        Me.cmdCancel.Location = New System.Drawing.Point(195, 80)
+        Me.cmdCancel.Name = "cmdCancel"
+        Me.cmdCancel.Text = "Cancel"
+        '
+        'frmLogin
+        '
+        Me.AcceptButton = Me.cmdOK
+        Me.CancelButton = Me.cmdCancel
+        Me.ClientSize = New System.Drawing.Size(284, 115)
+        Me.Controls.Add(Me.lblPassword)
+        Me.Controls.Add(Me.txtPassword)
+        Me.Controls.Add(Me.lblNewPassword)
+        Me.Controls.Add(Me.txtNewPassword)
+        Me.Controls.Add(Me.cmdOK)
+        Me.Controls.Add(Me.cmdCancel)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmLogin"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Login"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
     End Sub
 
     Private Sub frmLogin_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load

@@ -189,7 +189,7 @@ EventExitSub:
   End Sub
 
   Public Sub mnuDrawUnits_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDrawUnits.Click
-    ' Selects the same tsRect tool as mnuDrawRectangles.
+    ' Selects the same TOOL_RECTANGLE tool as mnuDrawRectangles.
     quadaTra.DrawShape = TOOL_STATE.TOOL_RECTANGLE
   End Sub
 

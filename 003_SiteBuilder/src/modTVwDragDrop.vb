@@ -37,7 +37,6 @@ Module modTVwDragDrop
     Public Const SDF_RIGHT As Integer = ScrollDirectionFlags.SDF_RIGHT
     Public Const SDF_UP As Integer = ScrollDirectionFlags.SDF_UP
     Public Const SDF_DOWN As Integer = ScrollDirectionFlags.SDF_DOWN
-    Public Const TVE_COLLAPSE As Integer = 1
     Public Const TVE_EXPAND As Integer = 2
     Public Const SB_HORZ As Integer = 0
     Public Const SB_VERT As Integer = 1
@@ -139,7 +138,8 @@ Module modTVwDragDrop
     Public Function SendMessage(ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
         Dim tree As TreeView = Window(hwnd)
         If wMsg <> WM_VSCROLL Or tree.TopNode Is Nothing Then Return 0
-        Dim node As TreeNode = If(wParam = SB_LINEUP, tree.TopNode.PrevVisibleNode, tree.TopNode.NextVisibleNode)
+        Dim node As TreeNode
+        If wParam = SB_LINEUP Then node = tree.TopNode.PrevVisibleNode Else node = tree.TopNode.NextVisibleNode
         If node IsNot Nothing Then tree.TopNode = node
         Return 0
     End Function
@@ -190,7 +190,7 @@ Module modTVwDragDrop
     Public Function TreeView_Expand(ByVal hwnd As Integer, ByVal hItem As Integer, ByVal flag As Integer) As Boolean
         Dim node As TreeNode = Item(hwnd, hItem)
         If node Is Nothing Then Return False
-        If flag = TVE_EXPAND Then node.Expand() Else If flag = TVE_COLLAPSE Then node.Collapse() Else node.Toggle()
+        If flag = TVE_EXPAND Then node.Expand()
         Return True
     End Function
 

@@ -71,7 +71,8 @@ namespace BellaRo
         /// Loading reports through its short result in the same way as Save.
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig), DispId(0x27)]
-        public virtual extern short Load([In, MarshalAs(UnmanagedType.BStr)] string strFileName);        [DispId(29)]
+        public virtual extern short Load([In, MarshalAs(UnmanagedType.BStr)] string strFileName);
+        [DispId(29)]
         public virtual extern string Version { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
         [DispId(5)]
         public virtual extern short PageWidth { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
@@ -408,7 +409,8 @@ namespace BellaRo
         [MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig), DispId(40)]
         short Save([MarshalAs(UnmanagedType.BStr), In] string strFileName);
         [DispId(0x27), MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig)]
-        short Load([MarshalAs(UnmanagedType.BStr), In] string strFileName);        /// <summary>
+        short Load([MarshalAs(UnmanagedType.BStr), In] string strFileName);
+        /// <summary>
         /// The control's properties; colours are OLE_COLOR values and the two fonts are OLE fonts.
         /// </summary>
         [DispId(29)]

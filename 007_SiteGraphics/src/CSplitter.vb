@@ -3,14 +3,13 @@ Option Explicit On
 ''' <summary>
 ''' Lets the user drag a separator bar to split its owner. MouseDown on the bar starts a drag at
 ''' that point of the bar; each MouseMove raises DoSplit, which may refuse the move, and moves the
-''' bar with the pointer inside the owner; MouseUp ends the drag and raises SplitComplete. The
-''' positions are measured from the bar's own top (or left, for a vertical bar).
+''' bar up or down with the pointer inside the owner; MouseUp ends the drag and raises
+''' SplitComplete. The positions are measured from the bar's own top.
 ''' </summary>
 Friend Class CSplitter
 
     Public Enum ESPLTOrientationConstants
         cSPLTOrientationHorizontal = 0
-        cSPLTOrientationVertical = 1
     End Enum
 
     Public Event DoSplit(ByRef bSplit As Boolean)
@@ -30,14 +29,10 @@ Friend Class CSplitter
 
     Private Property Position() As Integer
         Get
-            Return If(Orientation = ESPLTOrientationConstants.cSPLTOrientationHorizontal, m_Bar.Top, m_Bar.Left)
+            Return m_Bar.Top
         End Get
         Set(ByVal Value As Integer)
-            If Orientation = ESPLTOrientationConstants.cSPLTOrientationHorizontal Then
-                m_Bar.Top = Math.Max(0, Math.Min(Value, m_Owner.ClientSize.Height - m_Bar.Height))
-            Else
-                m_Bar.Left = Math.Max(0, Math.Min(Value, m_Owner.ClientSize.Width - m_Bar.Width))
-            End If
+            m_Bar.Top = Math.Max(0, Math.Min(Value, m_Owner.ClientSize.Height - m_Bar.Height))
         End Set
     End Property
 

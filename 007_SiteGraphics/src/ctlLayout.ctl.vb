@@ -237,6 +237,11 @@ Friend Class ctlLayout
     Private m_TimeOut As Short
     Private m_MaxEvents As Short
     Private m_DebugMode As Boolean
+    ''' <summary>
+    ''' The lines of the event log and the OLE colour of each, the welcome line included.
+    ''' </summary>
+    Private m_EventLines As List(Of String)
+    Private m_EventColors As New List(Of Integer)
 	
 	
 	''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
@@ -430,12 +435,6 @@ Friend Class ctlLayout
     End Sub
 
     ''' <summary>
-    ''' The lines of the event log and the OLE colour of each, the welcome line included.
-    ''' </summary>
-    Private m_EventLines As List(Of String)
-    Private m_EventColors As New List(Of Integer)
-
-    ''' <summary>
     ''' Adds one line at the end of the event log in the given OLE colour (0 black, 255 red,
     ''' 16711680 blue) and scrolls to it; once there are more than MaxEvents lines the oldest go.
     ''' The log is written whole, as rich text with one colour a line.
@@ -458,7 +457,8 @@ Friend Class ctlLayout
         Next
         rtf.Append("}")
         For i As Integer = 0 To m_EventLines.Count - 1
-            rtf.Append(If(i > 0, "\par ", "") & "\cf" & (i + 1) & " " & m_EventLines(i).Replace("\", "\\").Replace("{", "\{").Replace("}", "\}"))
+            If i > 0 Then rtf.Append("\par ")
+            rtf.Append("\cf" & (i + 1) & " " & m_EventLines(i).Replace("\", "\\").Replace("{", "\{").Replace("}", "\}"))
         Next
         txtEvent.Rtf = rtf.Append("}").ToString()
         txtEvent.Select(txtEvent.TextLength, 0)

@@ -9,23 +9,58 @@ Friend Class frmSplash
 
     Private Shared m_vb6FormDefInstance As frmSplash
 
-    Friend WithEvents lblVersion As New Label With {.AutoSize = True, .BackColor = Color.Transparent, .ForeColor = Color.Silver, .Location = New Point(32, 118)}
-    Friend WithEvents lblCopyright As New Label With {.AutoSize = True, .BackColor = Color.Transparent, .ForeColor = Color.Silver, .Location = New Point(33, 184)}
+    Friend WithEvents lblVersion As System.Windows.Forms.Label
+    Friend WithEvents lblCopyright As System.Windows.Forms.Label
     Public WithEvents SaltLic As AxSALTLICLib.AxSaltLic
 
     Public Sub New()
         MyBase.New()
-        SaltLic = New AxSALTLICLib.AxSaltLic
-        CType(SaltLic, System.ComponentModel.ISupportInitialize).BeginInit()
-        SaltLic.Visible = False
-        CType(SaltLic, System.ComponentModel.ISupportInitialize).EndInit()
-        BackgroundImage = My.Resources.GraphicsSplash
-        ClientSize = New Size(465, 240)
-        ControlBox = False
-        FormBorderStyle = FormBorderStyle.None
-        ShowInTaskbar = False
-        StartPosition = FormStartPosition.CenterScreen
-        Controls.AddRange(New Control() {lblVersion, lblCopyright, SaltLic})
+        InitializeComponent()
+    End Sub
+
+    Private Sub InitializeComponent()
+        Me.lblVersion = New System.Windows.Forms.Label
+        Me.lblCopyright = New System.Windows.Forms.Label
+        Me.SaltLic = New AxSALTLICLib.AxSaltLic
+        CType(Me.SaltLic, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'lblVersion
+        '
+        Me.lblVersion.AutoSize = True
+        Me.lblVersion.BackColor = System.Drawing.Color.Transparent
+        Me.lblVersion.ForeColor = System.Drawing.Color.Silver
+        Me.lblVersion.Location = New System.Drawing.Point(32, 118)
+        Me.lblVersion.Name = "lblVersion"
+        '
+        'lblCopyright
+        '
+        Me.lblCopyright.AutoSize = True
+        Me.lblCopyright.BackColor = System.Drawing.Color.Transparent
+        Me.lblCopyright.ForeColor = System.Drawing.Color.Silver
+        Me.lblCopyright.Location = New System.Drawing.Point(33, 184)
+        Me.lblCopyright.Name = "lblCopyright"
+        '
+        'SaltLic
+        '
+        Me.SaltLic.Name = "SaltLic"
+        Me.SaltLic.Visible = False
+        '
+        'frmSplash
+        '
+        Me.BackgroundImage = My.Resources.GraphicsSplash
+        Me.ClientSize = New System.Drawing.Size(465, 240)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.lblVersion)
+        Me.Controls.Add(Me.lblCopyright)
+        Me.Controls.Add(Me.SaltLic)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Name = "frmSplash"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        CType(Me.SaltLic, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
     End Sub
 
     Public Shared Property DefInstance() As frmSplash
@@ -42,7 +77,7 @@ Friend Class frmSplash
 
     Private Sub frmSplash_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Me.Icon = My.Resources.SiteGraphics
-        lblVersion.Text = String.Format(My.Resources.VersionInfo, Reflection.Assembly.GetExecutingAssembly.GetName.Version.ToString(2))
+        lblVersion.Text = My.Resources.VersionInfo
         lblCopyright.Text = My.Resources.CopyrightInfo
     End Sub
 
