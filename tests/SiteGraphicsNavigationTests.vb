@@ -79,6 +79,21 @@ Public Class SiteGraphicsNavigationTests
     End Sub
 
     <Fact>
+    Public Sub ButtonsUnderTheMapDrawTheirCaptions()
+        UI.Run(Sub()
+                   Dim f = Display.Open({"A12"})
+                   For Each button In {f.fpcLayout.cmdFind, f.fpcLayout.cmdTogglePan, f.fpcLayout.cmdConfig, f.fpcLayout.cmdTogglePanel}
+                       Using picture As New Bitmap(button.Width, button.Height)
+                           button.DrawToBitmap(picture, New Rectangle(Point.Empty, button.Size))
+                           Dim inside = From x In Enumerable.Range(4, button.Width - 8) From y In Enumerable.Range(4, button.Height - 8) Select picture.GetPixel(x, y)
+                           Assert.True(inside.Any(Function(c) c.GetBrightness() < 0.3), button.Name)
+                       End Using
+                   Next
+                   Display.Close(f)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PanelHidesAndShowsAndTheSplitterPlaceIsKept()
         UI.Run(Sub()
                    Dim f = Display.Open({"A12"}, "Separator = 0.75")
