@@ -44,6 +44,20 @@ Public Class SiteBuilderEditTests
                    Assert.Equal("100,102,104", Names(f.quadaTra0))
                    Dim boxes = Builder.Boxes(f.quadaTra0)
                    Assert.Equal({"0,0,100,200", "100,0,100,200", "200,0,100,200"}, {boxes("100"), boxes("102"), boxes("104")})
+                   ' A first OK refused for its width, with no count yet, still leaves the range to the next OK.
+                   Find.WhenShown(Of SiteBuilder.frmAddUnit)(Sub(d)
+                                                                 d.txtUnitNumber.Text = "200"
+                                                                 d.txtHeight.Text = "20"
+                                                                 d.txtWidth.Text = "0"
+                                                                 d.cmdOK.PerformClick()
+                                                                 d.txtWidth.Text = "10"
+                                                                 d.txtNumberOfUnits.Text = "2"
+                                                                 d.cmdOK.PerformClick()
+                                                             End Sub)
+                   Find.Press("Add Unit", "OK")
+                   f.tbtnAddUnits.PerformClick()
+                   Assert.True(Find.AllAnswered())
+                   Assert.Equal("100,102,104,200,201", Names(f.quadaTra0))
                    Builder.Close(f)
                End Sub)
     End Sub

@@ -254,15 +254,16 @@ Partial Friend Class FontBrowser
     ''' left untouched and the function returns False.
     ''' </summary>
     Private Function SelectFont(ByRef curFont As System.Drawing.Font, Optional ByRef PrinterDC As Integer = -1, Optional ByRef Owner As Integer = -1, Optional ByRef Color As Integer = 0) As Boolean
-        Dim cd As New System.Windows.Forms.FontDialog()
-        cd.Font = curFont
-        cd.Color = System.Drawing.Color.FromArgb(Color)
-        If cd.ShowDialog() = DialogResult.OK Then
-            curFont = cd.Font
-            Return True
-        Else
-            Return False
-        End If
+        Using cd As New System.Windows.Forms.FontDialog()
+            cd.Font = curFont
+            cd.Color = System.Drawing.ColorTranslator.FromOle(Color)
+            If cd.ShowDialog() = DialogResult.OK Then
+                curFont = cd.Font
+                Return True
+            Else
+                Return False
+            End If
+        End Using
     End Function
 
 

@@ -12,13 +12,14 @@ Class LogFile
         ' path is kept, and later Append calls still target it.
         Kill(mvarFileName)
         mvarFileName = ""
+        Delete = True
 Catch1:
     End Function
 
     Private Function Clear() As Boolean
         Dim i As Object
         On Error GoTo Catch1
-        For i = mcolLines.Count - 1 To 0 Step -1
+        For i = mcolLines.Count To 1 Step -1
             mcolLines.Remove(i)
         Next i
 
@@ -44,6 +45,7 @@ Catch1:
         End If
         Do Until EOF(ff)
             stemp = LineInput(ff)
+            mcolLines.Add(stemp)
         Loop
         Load = 1
         FileClose((ff))
@@ -127,7 +129,7 @@ Catch1:
     Private mcolLines As Collection
 
     Private Sub Class_Initialize_Renamed()
-
+        mcolLines = New Collection
     End Sub
 
     Public Sub New()

@@ -251,13 +251,16 @@ Module Routines
             start.wShowWindow = WindowStyle
         End If
         ' With no application name, CreateProcessA takes the program from the first token of
-        ' Pathname; handles are inherited and the child runs at normal priority.
+        ' Pathname; handles are inherited and the child runs at normal priority. A program that
+        ' cannot be started leaves nothing to wait for.
         Ret = CreateProcessA(0, Pathname, 0, 0, 1, NORMAL_PRIORITY_CLASS, 0, 0, start, proc)
+        If Ret = 0 Then Exit Sub
 
         ' Wait for the shelled application to finish:
         Ret = WaitForSingleObject(proc.hProcess, INFINITE)
-        ' Closes the process handle once the child has ended; the caller stays blocked until then,
-        ' so calling this from the UI thread freezes the window.
+        ' Closes the process and thread handles once the child has ended; the caller stays blocked
+        ' until then, so calling this from the UI thread freezes the window.
         Ret = CloseHandle(proc.hProcess)
+        Ret = CloseHandle(proc.hThread)
     End Sub
 End Module

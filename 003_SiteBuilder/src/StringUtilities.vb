@@ -313,7 +313,7 @@ Friend Module StringUtilities
 
         'Get total number of fields available
         TotalFields = 1
-        For StringCount = 1 To Len(FullString) - 1
+        For StringCount = 1 To Len(FullString)
             If InStr(StringCount, FullString, SplitChar, Compare) = StringCount Then TotalFields = TotalFields + 1
         Next
 

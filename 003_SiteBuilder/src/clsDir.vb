@@ -74,7 +74,7 @@ Friend Class clsDir
 				If Err.Number = 5 Then
 					Err.Clear()
 				End If
-				If filename <> "." Or filename <> ".." Then
+				If filename <> "." And filename <> ".." Then
 					FileList.Add(filename)
 				End If
 			End If

@@ -135,9 +135,9 @@ Friend Class frmAddUnit
             fOK = False
         End If
 
-        ' The multiple flag is recomputed from the count. For example, a ticked box with "1" gives
-        ' False, "3" gives True, and "x" gives False.
-        If ((txtNumberOfUnits.Text <> "") And IsNumeric(txtNumberOfUnits.Text)) And m_fMultiples = True Then
+        ' The multiple flag is recomputed from the box and the count. For example, a ticked box
+        ' with "1" gives False, "3" gives True, and "x" gives False.
+        If ((txtNumberOfUnits.Text <> "") And IsNumeric(txtNumberOfUnits.Text)) And chkMultiples.CheckState = 1 Then
             'the user is doing multiple units
             If (Val(txtNumberOfUnits.Text)) > 1 Then
                 m_fMultiples = True
@@ -149,7 +149,7 @@ Friend Class frmAddUnit
         End If
 
         ' The polygon flag works the same way, so a sides value of "2" keeps it True.
-        If (txtNumberOfSides.Text <> "") And IsNumeric(txtNumberOfSides.Text) And m_fPolygon = True Then
+        If (txtNumberOfSides.Text <> "") And IsNumeric(txtNumberOfSides.Text) And chkPolygon.CheckState = 1 Then
             'the user is doing a polygon
             If (Val(txtNumberOfSides.Text)) > 1 Then
                 m_fPolygon = True
@@ -161,8 +161,8 @@ Friend Class frmAddUnit
         End If
 
         ' Val reads the leading number, so "abc" or an empty box gives 0 and fails. The method
-        ' exits before Tag is set, so the form stays open with Tag unchanged, while both flags
-        ' have already been rewritten.
+        ' exits before Tag is set, so the form stays open with Tag unchanged; the next OK
+        ' recomputes both flags from the boxes.
         If Val(txtWidth.Text) < 1 Or Val(txtHeight.Text) < 1 Then
             MsgBox("Width and height must be greater than or equal to 1.", MsgBoxStyle.Critical, "Add Unit")
             Exit Sub

@@ -10,8 +10,8 @@ Partial Friend Class frmMain
   ''' <summary>
   ''' Runs whenever the form closes, including through mnuFileExit. A dirty layout triggers a save
   ''' prompt before the window settings are written to the registry. The Cancel answer and a
-  ''' cancelled file dialog set eventArgs.Cancel so the window stays open. A failed SaveFile jumps
-  ''' to EventExitSub without cancelling, which skips the settings writes below.
+  ''' cancelled file dialog set eventArgs.Cancel so the window stays open. A failed SaveFile does
+  ''' the same, and jumps to EventExitSub, which skips the settings writes below.
   ''' </summary>
   Private Sub frmMain_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
     If quadaTra.IsDirty Then
@@ -25,12 +25,12 @@ Partial Friend Class frmMain
           ' Save changes to current file
           Dim sFile As String = quadaTra.FileName
           If sFile <> "" Then
-            If Not SaveFile(sFile) Then GoTo EventExitSub
+            If Not SaveFile(sFile) Then eventArgs.Cancel = True : GoTo EventExitSub
           Else
             ' File hasn't been saved yet.  Prompt user for name.
             sFile = PromptForSave(Me, New SaveFileDialog, GetPath, msDefExt, msFileFilter)
             If sFile <> "" Then
-              If Not SaveFile(sFile) Then GoTo EventExitSub
+              If Not SaveFile(sFile) Then eventArgs.Cancel = True : GoTo EventExitSub
             Else
               ' User cancelled so stop closing the form.
               eventArgs.Cancel = True
@@ -213,13 +213,15 @@ EventExitSub:
       Exit Sub
     End If
     ' If site is dirty and a different site is being opened then ask if they want to save.
-    If quadaTra.IsDirty And CStr(quadaTra.FileName) <> filename And Len(quadaTra.FileName) > 0 Then
+    If quadaTra.IsDirty And CStr(quadaTra.FileName) <> filename Then
       'Save changes to current file
       Select Case MsgBox("Do you want to save changes to the current Site?", CType(MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel, MsgBoxStyle), "Open File")
-        ' Yes saves through the File Save handler, so an unnamed layout would get the save dialog.
-        ' Cancel abandons the open, and No goes straight on to LoadFile.
+        ' Yes saves through the File Save handler, so an unnamed layout gets the save dialog; a
+        ' save that fails or is cancelled leaves the layout dirty and abandons the open. Cancel
+        ' abandons it too, and No goes straight on to LoadFile.
         Case MsgBoxResult.Yes
           mnuFileSave_Click(Me.mnuFileSave, New System.EventArgs)
+          If quadaTra.IsDirty Then Exit Sub
         Case MsgBoxResult.Cancel
           Exit Sub
       End Select

@@ -39,10 +39,12 @@ Cancel_Click:
 		Dim strFileName As String
 		If quadaTra.IsDirty Then
 			' This is the same Yes/No/Cancel prompt as on close; Yes saves through the regular
-			' save handler before the open dialog appears.
+			' save handler before the open dialog appears, and a save that fails or is cancelled
+			' leaves the drawing dirty and ends the command.
 			Select Case MsgBox("Do you want to save changes to the current Site?", MsgBoxStyle.OKCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question, "Open File")
 				Case MsgBoxResult.Yes
 					mnuFileSave_Click(mnuFileSave, New System.EventArgs())
+					If quadaTra.IsDirty Then GoTo Cancel_Click
 				Case MsgBoxResult.Cancel
 					GoTo Cancel_Click
 			End Select
@@ -61,15 +63,16 @@ Cancel_Click:
 			Select Case MsgBox("Do you want to save changes to the current Site?", MsgBoxStyle.OKCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question, "Open File")
 				Case MsgBoxResult.Yes
 					mnuFileSave_Click(mnuFileSave, New System.EventArgs())
+					If quadaTra.IsDirty Then GoTo Cancel_Click
 				Case MsgBoxResult.Cancel
 					GoTo Cancel_Click
 			End Select
 		End If
-		' An empty answer leaves sPageHeight at its default of 0, which fails the range check
-		' below and cancels the new drawing.
+		' An empty answer, or one that is not a whole number in Short range, leaves sPageHeight
+		' at 0, which fails the range check below and cancels the new drawing.
 		strInput = InputBox("Page height?" & vbCrLf & vbCrLf & "(1 to " & CStr(10000) & ")", "Page Height")
 		If strInput <> "" Then
-			sPageHeight = CInt(strInput)
+			Short.TryParse(strInput, sPageHeight)
 		End If
 		
 		' The page must be 1 to 10000 units on each side; for example, 0 or 12000 ends the command
@@ -78,7 +81,7 @@ Cancel_Click:
 		
 		strInput = InputBox("Page width?" & vbCrLf & vbCrLf & "(1 to " & CStr(10000) & ")", "Page Width")
 		If strInput <> "" Then
-			sPageWidth = CInt(strInput)
+			Short.TryParse(strInput, sPageWidth)
 		End If
 		
 		If sPageWidth < 1 Or sPageWidth > 10000 Then GoTo Cancel_Click
@@ -119,13 +122,13 @@ Cancel_Click:
 	Private Sub tvwTemplates_MouseDownEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles tvwTemplates.MouseDown
 		'begin drag rclick or lclick
 		If eventArgs.Button = System.Windows.Forms.MouseButtons.Left And Not m_dragging Then
-			' The button and the screen cursor position are recorded here; MouseMove only
-			' continues with this same button, and BeginDrag measures the movement from this
-			' point.
+			' The button and the press point, in the tree's own coordinates as MouseMove gives
+			' them, are recorded here; MouseMove only continues with this same button, and
+			' BeginDrag measures the movement from this point.
 			m_iButton = eventArgs.Button
 			' The tree takes the keys, so that Escape can end the drag.
 			tvwTemplates.Focus()
-			GetCursorPos(m_ptBtnDown)
+			m_ptBtnDown = New Point(eventArgs.X, eventArgs.Y)
 			m_nodDrag = tvwTemplates.GetNodeAt(New Point(eventArgs.X, eventArgs.Y))
 			tvwTemplates.SelectedNode = m_nodDrag
 			
@@ -325,6 +328,8 @@ Cancel_Click:
 	
 	Private Sub UpdateMiniDrawing()
 		'update the viewing window rectangle in the mini drawing
+		' A template preview (Tag False) has no view rectangle and is left as it is.
+		If Not CBool(IsiTemplatePreview.Tag) Then Exit Sub
 		Dim iViewLeft As Integer
 		Dim iViewTop As Integer
 		Dim iViewWidth As Integer

@@ -49,7 +49,7 @@ Friend Class frmSplash
 		Me.Icon = My.Resources.SiteBuilder
 
 		If FileUtilities.FileExists(VB6.GetPath & "\SiteBuilder1.bmp") = True Then
-			Me.BackgroundImage = System.Drawing.Image.FromFile((VB6.GetPath & "\SiteBuilder1.bmp"))
+			Me.BackgroundImage = System.Drawing.Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(VB6.GetPath & "\SiteBuilder1.bmp")))
 			AtlHiMetricToPixel(Me.BackgroundImage.Width, Me.BackgroundImage.Height, lX, lY)
 			Me.Width = Me.BackgroundImage.Width
 			Me.Height = Me.BackgroundImage.Height

@@ -4,14 +4,17 @@ Module modSharedRoutines
     ''' Buffer filled by GetTextMetricsA; only tmHeight is read in this module.
     ''' </summary>
     Private Structure TEXTMETRIC
-        Dim tmHeight As Short 'LONG
-        Dim tmAscent As Short 'LONG
-        Dim tmDescent As Short 'LONG
-        Dim tmInternalLeading As Short 'LONG
-        Dim tmExternalLeading As Short 'LONG
-        Dim tmAveCharWidth As Short ' LONG
-        Dim tmMaxCharWidth As Short 'LONG
-        Dim tmWeight As Short 'LONG
+        Dim tmHeight As Integer 'LONG
+        Dim tmAscent As Integer 'LONG
+        Dim tmDescent As Integer 'LONG
+        Dim tmInternalLeading As Integer 'LONG
+        Dim tmExternalLeading As Integer 'LONG
+        Dim tmAveCharWidth As Integer ' LONG
+        Dim tmMaxCharWidth As Integer 'LONG
+        Dim tmWeight As Integer 'LONG
+        Dim tmOverhang As Integer
+        Dim tmDigitizedAspectX As Integer
+        Dim tmDigitizedAspectY As Integer
         'UPGRADE_WARNING: Fixed-length string size must fit in the buffer.
         <VBFixedString(1), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=1)> Public tmItalic As String
         'UPGRADE_WARNING: Fixed-length string size must fit in the buffer.
@@ -30,9 +33,6 @@ Module modSharedRoutines
         <VBFixedString(1), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=1)> Public tmPitchAndFamily As String
         'UPGRADE_WARNING: Fixed-length string size must fit in the buffer.
         <VBFixedString(1), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=1)> Public tmCharSet As String
-        Dim tmOverhang As Short
-        Dim tmDigitizedAspectX As Short
-        Dim tmDigitizedAspectY As Short
     End Structure
 
     ''' <summary>

@@ -6,18 +6,18 @@ Module quadaTraRoutines
     ''' </summary>
     Public Enum Colors
         MistyRose = &HE1E4FF
-        Red = &HFF0000
+        Red = &HFF&
         Firebrick = &H2222B2
         Orange = &H80FF
-        Yellow = &HFFFF00
+        Yellow = &HFFFF&
         Goldenrod = &H20A5DA
         Parchment = &HC8E2F7
         SpringGreen = &H7FFF00
         Green = &HFF00
         ForestGreen = &H228B22
-        Cyan = &HFFFF&
+        Cyan = &HFFFF00
         DodgerBlue = &HFF901E
-        Blue = &HFF&
+        Blue = &HFF0000
         DeepSkyBlue = &HFFBF00
         Magenta = &HFF00FF
         White = &HFFFFFF

@@ -96,7 +96,7 @@ Module FileUtilities
     ''' Looks up a top-level window by its caption and returns 0 when none matches; BrowseFolder
     ''' uses the result as the dialog owner.
     ''' </summary>
-    Private Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpclassname As String, ByVal lpCaption As String) As Short
+    Private Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpclassname As String, ByVal lpCaption As String) As Integer
     Private Declare Function SHGetPathFromIDList Lib "shell32.dll" Alias "SHGetPathFromIDListA" (ByVal pIdl As Integer, ByVal pszPath As String) As Integer
     Private Declare Function SHBrowseForFolder Lib "shell32.dll" Alias "SHBrowseForFolderA" (ByRef lpBrowseInfo As BROWSEINFO) As Integer
     Private Declare Function GetOpenFileName Lib "comdlg32.dll" Alias "GetOpenFileNameA" (ByRef pOpenfilename As OPENFILENAME) As Boolean
@@ -106,12 +106,12 @@ Module FileUtilities
         Dim udtBI As BROWSEINFO
         Dim PathIDList As Integer
         Dim szFolder As String
-        Dim i As Short
+        Dim i As Integer
         Dim sReturn As String
         udtBI = New BROWSEINFO
         ' With no form name the owner handle stays 0, so the dialog opens without an owner window.
         If Not IsNothing(strFormName) Then
-            i = FindWindow(0, strFormName)
+            i = FindWindow(vbNullString, strFormName)
         End If
         udtBI.hOwner = i
         udtBI.lpszTitle = strPrompt
@@ -129,10 +129,12 @@ Module FileUtilities
         If SHGetPathFromIDList(PathIDList, szFolder) = 0 Then
             sReturn = ""
         Else
-            ' Cuts the buffer at the first null: for a written path C:\Data the null sits at
-            ' position 8 and Left keeps 7 characters.
-            sReturn = Left(szFolder, InStr(szFolder, vbNullChar) - 1)
+            ' Cuts the buffer at the first null: for a written path C:\Data followed by a null the
+            ' text before it is C:\Data; a buffer without a null is kept whole.
+            sReturn = Split(szFolder, vbNullChar)(0)
         End If
+        ' The item identifier list is the shell's memory; freeing 0 after a cancel does nothing.
+        System.Runtime.InteropServices.Marshal.FreeCoTaskMem(New IntPtr(PathIDList))
         Return sReturn
     End Function
 
@@ -317,8 +319,9 @@ Module FileUtilities
     Private Sub OF_to_MSAOF(ByRef [of] As OPENFILENAME, ByRef msaof As MSA_OPENFILENAME)
 
         ' The API writes a null-terminated path into the null-padded buffer; keeping the text
-        ' before the first null drops the padding.
-        msaof.strFullPathReturned = Left([of].lpstrFile, InStr([of].lpstrFile, vbNullChar) - 1)
+        ' before the first null drops the padding, and a path that comes back without one is kept
+        ' whole.
+        msaof.strFullPathReturned = Split([of].lpstrFile, vbNullChar)(0)
         msaof.strFileNameReturned = [of].lpstrFileTitle
         ' Both are offsets into the full path, marking where the file name and its extension
         ' begin.
@@ -329,7 +332,8 @@ Module FileUtilities
 
     Private Sub MSAOF_to_OF(ByRef msaof As MSA_OPENFILENAME, ByRef [of] As OPENFILENAME)
         Dim strFilt As New VB6.FixedLengthString(512)
-        [of].hwndOwner = VB6.GetHInstance.ToInt32()
+        ' The dialog opens without an owner window.
+        [of].hwndOwner = 0
         [of].hInstance = 0
         [of].lpstrCustomFilter = 0
         [of].nMaxCustrFilter = 0

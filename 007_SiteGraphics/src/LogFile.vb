@@ -17,6 +17,7 @@ Friend Class LogFile
         End If
         Kill(mvarFileName)
         mvarFileName = ""
+        Delete = True
 hell:
     End Function
 
@@ -24,7 +25,7 @@ hell:
     Private Function Clear() As Boolean
         On Error GoTo hell
         Dim intIndex As Object
-        For intIndex = mcolLines.Count - 1 To 0 Step -1
+        For intIndex = mcolLines.Count To 1 Step -1
             mcolLines.Remove(intIndex)
         Next
 hell:
@@ -50,6 +51,7 @@ hell:
         End If
         Do While Not EOF(intChannel)
             strLine = LineInput(intChannel)
+            mcolLines.Add(strLine)
         Loop
         Load = True
         FileClose(intChannel)
@@ -127,6 +129,7 @@ hell:
 
 
     Private Sub Class_Initialize_Renamed()
+        mcolLines = New Collection
     End Sub
     Public Sub New()
         MyBase.New()

@@ -207,13 +207,22 @@ Module Routines
         End If
     End Sub
     ''' <summary>
-    ''' ORs in 2^bitPos, so setting bit 1 of 5 gives 7.
+    ''' ORs in 2^bitPos, so setting bit 1 of 5 gives 7; the sign bit (31, or 15 in SetBitInt) is
+    ''' ORed in as a literal, as in GetBit and ClearBit.
     ''' </summary>
     Public Sub SetBit(ByRef lngFlags As Integer, ByVal bitPos As Short)
-        lngFlags = (lngFlags Or (2 ^ bitPos))
+        If bitPos = 31 Then
+            lngFlags = (lngFlags Or &H80000000)
+        Else
+            lngFlags = (lngFlags Or (2 ^ bitPos))
+        End If
     End Sub
     Public Sub SetBitInt(ByRef intFlags As Short, ByVal bitPos As Short)
-        intFlags = (intFlags Or (2 ^ bitPos))
+        If bitPos = 15 Then
+            intFlags = (intFlags Or &H8000S)
+        Else
+            intFlags = (intFlags Or (2 ^ bitPos))
+        End If
     End Sub
     ''' <summary>
     ''' Returns False unless an error is raised before the first Return, in which case control jumps

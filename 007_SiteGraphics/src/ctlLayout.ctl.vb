@@ -2066,6 +2066,7 @@ Error_:
 
         WindowZoom = m_def_WindowZoom
         AlarmZoomLevel = m_def_AlarmZoomLevel
+        PanningZoomLevel = m_def_PanningZoomLevel
         m_SlidePan = m_def_SlidePan
         Timeout = m_def_TimeOut
         MaxEvents = m_def_MaxEvents

@@ -101,7 +101,7 @@ Partial Friend Class frmFalconDisplay
 		If m_IgnoreAlpha AndAlso InStr(1, eventArgs.eventText, "UNIT", CompareMethod.Text) <> 0 Then
 			' The offset of 5 skips "UNIT" and the one character after it. In "UNIT 12R", Code is
 			' "12R"; its last character R is in Q–Z, so every "12R" in the text becomes "12".
-			Code = Trim(Mid(eventArgs.eventText, InStrRev(eventArgs.eventText, "UNIT") + 5))
+			Code = Split(Trim(Mid(eventArgs.eventText, InStrRev(eventArgs.eventText, "UNIT") + 5)))(0)
 			Dim sChar As String
 			sChar = VB.Right(Code, 1)
 			If UCase(sChar) >= "Q" And UCase(sChar) <= "Z" Then
@@ -372,6 +372,7 @@ System.Reflection.Assembly.GetExecutingAssembly.GetName.Name)
         frmConfigForm = New frmFalconConfig
 		
 		frmConfigForm.ShowDialog()
+		frmConfigForm.Dispose()
 		
 		LoadINIFile()
 		

@@ -18,14 +18,17 @@ Friend Module modSharedRoutines
     ''' strings for marshalling.
     ''' </summary>
     Private Structure TEXTMETRIC
-        Dim tmHeight As Short
-        Dim tmAscent As Short
-        Dim tmDescent As Short
-        Dim tmInternalLeading As Short
-        Dim tmExternalLeading As Short
-        Dim tmAveCharWidth As Short
-        Dim tmMaxCharWidth As Short
-        Dim tmWeight As Short
+        Dim tmHeight As Integer
+        Dim tmAscent As Integer
+        Dim tmDescent As Integer
+        Dim tmInternalLeading As Integer
+        Dim tmExternalLeading As Integer
+        Dim tmAveCharWidth As Integer
+        Dim tmMaxCharWidth As Integer
+        Dim tmWeight As Integer
+        Dim tmOverhang As Integer
+        Dim tmDigitizedAspectX As Integer
+        Dim tmDigitizedAspectY As Integer
         <VBFixedString(1), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=1)> Public tmItalic As String
         <VBFixedString(1), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=1)> Public tmUnderlined As String
         <VBFixedString(1), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=1)> Public tmStruckOut As String
@@ -35,9 +38,6 @@ Friend Module modSharedRoutines
         <VBFixedString(1), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=1)> Public tmBreakChar As String
         <VBFixedString(1), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=1)> Public tmPitchAndFamily As String
         <VBFixedString(1), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=1)> Public tmCharSet As String
-        Dim tmOverhang As Short
-        Dim tmDigitizedAspectX As Short
-        Dim tmDigitizedAspectY As Short
     End Structure
     Private Declare Function GetWindowDC Lib "user32" (ByVal hwnd As Integer) As Integer
     Private Declare Function GetTextMetrics Lib "gdi32" Alias "GetTextMetricsA" (ByVal hdc As Integer, ByRef lpMetrics As TEXTMETRIC) As Integer
@@ -194,8 +194,9 @@ AtlHiMetricToPixelExit:
 
         On Error GoTo [Catch]
         ' The result depends only on whether evaluating this line raises an error: any error goes
-        ' to [Catch] and gives True, otherwise False.
-        Debug.Print(1 / 0) 'intentional error
+        ' to [Catch] and gives True, otherwise False. Integer division by zero raises one; a
+        ' release build leaves the call out, so there the result is False.
+        Debug.Print(1 \ CInt(DebugMode)) 'intentional error
         Return DebugMode 'will only be reached if not error; should be false
 [Catch]:
         Return True 'must be in debug mode

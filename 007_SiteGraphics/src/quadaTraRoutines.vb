@@ -131,15 +131,15 @@ Friend Module quadaTraRoutines
         '
         ' >>> Pan Process <<<
         '
+        ' Check Pan Percent
+        If msPanPercent = 0 Then msPanPercent = 0.5
         ' Proceed Based Upon Panning Request
         If mfSlidePan Then
-            ' Check Pan Percent
-            If msPanPercent = 0 Then msPanPercent = 0.5
             ' Obtain Process Variables
             '  Loop Count
             Dim intLoop As Short
-            ' Before this, an unset fraction of 0 has been replaced by 0.5 and stored, so later
-            ' calls in either mode also use 0.5. The step count is ZoomLevel/200, capped at 12,
+            ' Before this, an unset fraction of 0 has been replaced by 0.5 and stored, in either
+            ' mode. The step count is ZoomLevel/200, capped at 12,
             ' scaled by the fraction, and at least 1. Example: ZoomLevel 2000 gives 10, and times
             ' 0.5 gives 5 steps.
             intLoop = QuadaTra.ZoomLevel / 200
@@ -236,7 +236,7 @@ Friend Module quadaTraRoutines
     End Sub
     ''' <summary>
     ''' Sets the &amp;H2000000 bit and keeps every other bit of the given value. For example,
-    ''' Colors.Blue (255) becomes &amp;H20000FF. The ByRef argument is only read, not changed.
+    ''' Colors.Red (255) becomes &amp;H20000FF. The ByRef argument is only read, not changed.
     ''' </summary>
     Public Function ForceSolidColor(ByRef RGB_Renamed As Integer) As Integer
         ' ForceSolidColor
@@ -249,18 +249,18 @@ Friend Module quadaTraRoutines
     ''' </summary>
     Public Enum Colors
         MistyRose = 14804223
-        Red = 16711680
+        Red = 255
         Firebrick = 2237106
         Orange = 33023
-        Yellow = 16776960
+        Yellow = 65535
         Goldenrod = 2139610
         Parchment = 13165303
         SpringGreen = 8388352
         Green = 65280
         ForestGreen = 2263842
-        Cyan = 65535
+        Cyan = 16776960
         DodgerBlue = 16748574
-        Blue = 255
+        Blue = 16711680
         DeepSkyBlue = 16760576
         Magenta = 16711935
         White = 16777215
