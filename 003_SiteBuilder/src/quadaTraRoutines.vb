@@ -119,11 +119,10 @@ Module quadaTraRoutines
         Dim sPanVert As Short
         Dim sIterations As Short
 
-        If mfSlidePan Then
+        ' An unset percent becomes half the window, for both the sliding and the immediate pan.
+        If msPanPercent = 0 Then msPanPercent = 0.5
 
-            ' An unset percent becomes half the window here; the immediate branch below uses
-            ' msPanPercent exactly as stored, so a value of 0 there pans by nothing.
-            If msPanPercent = 0 Then msPanPercent = 0.5
+        If mfSlidePan Then
 
             ' The step count grows with zoom level, one step per 200, capped at 12, then scaled by
             ' the pan fraction and kept at least 1. E.g. ZoomLevel 1000 gives 5, times 0.5 is 2.5,
