@@ -7,17 +7,17 @@
  * removing the last one releases the connection point; every add and remove locks the provider so
  * the list, connection point and cookies change together.
  */
-namespace FALCONLib{[System.Runtime.InteropServices.TypeLibType((System.Int16)16)][System.Runtime.InteropServices.ClassInterface((System.Int16)0)]
+namespace FALCONLib{[System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden)][System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]
 public sealed class _DFalconEvents_SinkHelper : FALCONLib._DFalconEvents
-{public void UpdateText(string eventText){if((((object)m_UpdateTextDelegate)!=null)){m_UpdateTextDelegate((string)eventText);
+{public void UpdateText(string eventText){if(m_UpdateTextDelegate!=null){m_UpdateTextDelegate(eventText);
 }
-}public void UpdateGraphics(string strSection,string strUnit,string strLetter,short iFlags){if((((object)m_UpdateGraphicsDelegate)!=null)){m_UpdateGraphicsDelegate((string)strSection,(string)strUnit,(string)strLetter,(short)iFlags);
+}public void UpdateGraphics(string strSection,string strUnit,string strLetter,short iFlags){if(m_UpdateGraphicsDelegate!=null){m_UpdateGraphicsDelegate(strSection,strUnit,strLetter,iFlags);
 }
-}public void UpdateTime(string strTime){if((((object)m_UpdateTimeDelegate)!=null)){m_UpdateTimeDelegate((string)strTime);
+}public void UpdateTime(string strTime){if(m_UpdateTimeDelegate!=null){m_UpdateTimeDelegate(strTime);
 }
-}public void UpdateGraphicsXT(short iFlags,string strUnitId){if((((object)m_UpdateGraphicsXTDelegate)!=null)){m_UpdateGraphicsXTDelegate((short)iFlags,(string)strUnitId);
+}public void UpdateGraphicsXT(short iFlags,string strUnitId){if(m_UpdateGraphicsXTDelegate!=null){m_UpdateGraphicsXTDelegate(iFlags,strUnitId);
 }
-}internal _DFalconEvents_SinkHelper() : base(){m_dwCookie=(int)0;m_UpdateTextDelegate=null;m_UpdateGraphicsDelegate=null;m_UpdateTimeDelegate=null;m_UpdateGraphicsXTDelegate=null;}public _DFalconEvents_UpdateTextEventHandler m_UpdateTextDelegate;
+}internal _DFalconEvents_SinkHelper() : base(){m_dwCookie=0;m_UpdateTextDelegate=null;m_UpdateGraphicsDelegate=null;m_UpdateTimeDelegate=null;m_UpdateGraphicsXTDelegate=null;}public _DFalconEvents_UpdateTextEventHandler m_UpdateTextDelegate;
 /// <summary>
 /// Each add method fills just one of these four fields on a fresh helper, and the constructor
 /// leaves the others null, so the helper's callback methods skip them. Example: one UpdateText
@@ -37,30 +37,30 @@ public System.Int32 m_dwCookie;
 /// Dispatch interface the control calls back on; calls arrive by the DispId on each method, not by
 /// name or declaration order, so the ids must keep matching the control's.
 /// </summary>
-[System.Runtime.InteropServices.ComImport][System.Runtime.InteropServices.TypeLibType((System.Int16)4096)][System.Runtime.InteropServices.InterfaceType((System.Int16)2)][System.Runtime.InteropServices.Guid("D1106426-A999-11D2-862A-00AA00A19667")]
+[System.Runtime.InteropServices.ComImport][System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)][System.Runtime.InteropServices.InterfaceType(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIDispatch)][System.Runtime.InteropServices.Guid("D1106426-A999-11D2-862A-00AA00A19667")]
 public interface _DFalconEvents
-{[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)3)]
+{[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId(3)]
 void UpdateTime([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strTime);
 /// <summary>
 /// Section, unit and letter arrive as BSTR strings and the 16-bit flags value is passed on
 /// unchanged.
 /// </summary>
-[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)2)]
+[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId(2)]
 void UpdateGraphics([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strSection,[System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strUnit,[System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strLetter,System.Int16 iFlags);
-[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)1)]
+[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId(1)]
 void UpdateText([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string eventText);
-[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)4)]
+[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId(4)]
 void UpdateGraphicsXT(System.Int16 iFlags,[System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strUnitId);
 }
 /// <summary>
 /// Each delegate has the same parameters as its interface method, so the sink helper passes the
 /// arguments straight through; ComVisible false keeps these delegates out of the COM view.
 /// </summary>
-[System.Runtime.InteropServices.ComVisible((System.Boolean)false)]
+[System.Runtime.InteropServices.ComVisible(false)]
 public delegate void _DFalconEvents_UpdateGraphicsEventHandler([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strSection,[System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strUnit,[System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strLetter,System.Int16 iFlags);
-[System.Runtime.InteropServices.ComVisible((System.Boolean)false)]
+[System.Runtime.InteropServices.ComVisible(false)]
 public delegate void _DFalconEvents_UpdateTimeEventHandler([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strTime);
-[System.Runtime.InteropServices.ComVisible((System.Boolean)false)]
+[System.Runtime.InteropServices.ComVisible(false)]
 public delegate void _DFalconEvents_UpdateGraphicsXTEventHandler(System.Int16 iFlags,[System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string strUnitId);
 /// <summary>
 /// The runtime dispatches the extern methods of this ComImport class to the COM object;
@@ -68,40 +68,40 @@ public delegate void _DFalconEvents_UpdateGraphicsXTEventHandler(System.Int16 iF
 /// the attribute's list.
 /// </summary>
 [System.Runtime.InteropServices.ComImport][System.Runtime.InteropServices.Guid("D1106427-A999-11D2-862A-00AA00A19667")]
-[System.Runtime.InteropServices.TypeLibType((System.Int16)34)]
+[System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate|System.Runtime.InteropServices.TypeLibTypeFlags.FControl)]
 [System.Runtime.InteropServices.ComSourceInterfaces("FALCONLib._DFalconEvents\0\0")]
-[System.Runtime.InteropServices.ClassInterface((System.Int16)0)]
+[System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]
 public class FalconClass : FALCONLib._DFalcon, FALCONLib.Falcon, FALCONLib._DFalconEvents_Event
-{[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)3)]
+{[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId(3)]
 public virtual extern System.Int16 Open();
 /// <summary>
 /// AboutBox takes no arguments and returns nothing; its negative DispId lies outside the 1 to 4
 /// range used by the callbacks and must match the control's id.
 /// </summary>
-[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)(-552))]
+[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId(-552)]
 public virtual extern void AboutBox();
-[System.Runtime.InteropServices.DispId((System.Int32)1)]
+[System.Runtime.InteropServices.DispId(1)]
 public virtual extern string Port{[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][return:System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]get;[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][param:System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]set;}
-[System.Runtime.InteropServices.DispId((System.Int32)2)]
+[System.Runtime.InteropServices.DispId(2)]
 public virtual extern System.Int16 Baud{[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]get;[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]set;}
 }
 /// <summary>
 /// Dispatch interface with the same two methods and ids as FalconClass, so calls through either one
 /// reach the same dispatch ids.
 /// </summary>
-[System.Runtime.InteropServices.ComImport][System.Runtime.InteropServices.TypeLibType((System.Int16)4112)][System.Runtime.InteropServices.InterfaceType((System.Int16)2)]
+[System.Runtime.InteropServices.ComImport][System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable|System.Runtime.InteropServices.TypeLibTypeFlags.FHidden)][System.Runtime.InteropServices.InterfaceType(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIDispatch)]
 [System.Runtime.InteropServices.Guid("D1106425-A999-11D2-862A-00AA00A19667")]
 public interface _DFalcon
-{[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)3)]
+{[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId(3)]
 System.Int16 Open();
-[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId((System.Int32)(-552))]
+[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig|System.Runtime.CompilerServices.MethodImplOptions.InternalCall)][System.Runtime.InteropServices.DispId(-552)]
 void AboutBox();
 /// <summary>
 /// Name of the serial port the control opens, such as "Com2".
 /// </summary>
-[System.Runtime.InteropServices.DispId((System.Int32)1)]
+[System.Runtime.InteropServices.DispId(1)]
 string Port{[return:System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]get;[param:System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]set;}
-[System.Runtime.InteropServices.DispId((System.Int32)2)]
+[System.Runtime.InteropServices.DispId(2)]
 System.Int16 Baud{get;set;}
 }
 /// <summary>
@@ -113,13 +113,13 @@ public interface Falcon : FALCONLib._DFalcon, FALCONLib._DFalconEvents_Event
 /// <summary>
 /// .NET view of the control's events; _DFalconEvents_EventProvider connects the handlers.
 /// </summary>
-[System.Runtime.InteropServices.ComEventInterface(typeof(FALCONLib._DFalconEvents),typeof(FALCONLib._DFalconEvents_EventProvider))][System.Runtime.InteropServices.ComVisible((System.Boolean)false)]
+[System.Runtime.InteropServices.ComEventInterface(typeof(FALCONLib._DFalconEvents),typeof(FALCONLib._DFalconEvents_EventProvider))][System.Runtime.InteropServices.ComVisible(false)]
 public interface _DFalconEvents_Event
 {}
-[System.Runtime.InteropServices.ComVisible((System.Boolean)false)]
+[System.Runtime.InteropServices.ComVisible(false)]
 public delegate void _DFalconEvents_UpdateTextEventHandler([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string eventText);
 sealed partial class _DFalconEvents_EventProvider : FALCONLib._DFalconEvents_Event, System.IDisposable
-{private void Init(){System.Runtime.InteropServices.ComTypes.IConnectionPoint tmp=default(System.Runtime.InteropServices.ComTypes.IConnectionPoint);System.Guid remarg=default(System.Guid);remarg=new System.Guid(new byte[]{(byte)38,(byte)100,(byte)16,(byte)209,(byte)153,(byte)169,(byte)210,(byte)17,(byte)134,(byte)42,(byte)0,(byte)170,(byte)0,(byte)161,(byte)150,(byte)103});m_ConnectionPointContainer.FindConnectionPoint(ref remarg,out tmp);m_ConnectionPoint=(System.Runtime.InteropServices.ComTypes.IConnectionPoint)tmp;m_aEventSinkHelpers=new System.Collections.ArrayList();}public void add_UpdateText(FALCONLib._DFalconEvents_UpdateTextEventHandler h){System.Threading.Monitor.Enter(this);
+{private void Init(){System.Guid eventsGuid=typeof(FALCONLib._DFalconEvents).GUID;m_ConnectionPointContainer.FindConnectionPoint(ref eventsGuid,out m_ConnectionPoint);m_aEventSinkHelpers=new System.Collections.ArrayList();}public void add_UpdateText(FALCONLib._DFalconEvents_UpdateTextEventHandler handler){System.Threading.Monitor.Enter(this);
 // Init runs only when no connection point is held, either on the first add or after the last
 // handler was removed and both the connection point and the list were set to null. It looks up the
 // connection point by the fixed event interface id and creates an empty sink list; if the lookup
@@ -128,26 +128,27 @@ try{if((m_ConnectionPoint==null))
 {Init();}
 // Advise runs before the delegate is stored and the sink is listed, so a failed Advise adds
 // nothing to the list. Adding the same handler twice advises two separate sinks.
-FALCONLib._DFalconEvents_SinkHelper s=new FALCONLib._DFalconEvents_SinkHelper();System.Int32 cookie=(int)0;m_ConnectionPoint.Advise(s,out cookie);s.m_dwCookie=cookie;s.m_UpdateTextDelegate=h;m_aEventSinkHelpers.Add(s);}finally{System.Threading.Monitor.Exit(this);
+FALCONLib._DFalconEvents_SinkHelper helper=new FALCONLib._DFalconEvents_SinkHelper();m_ConnectionPoint.Advise(helper,out helper.m_dwCookie);helper.m_UpdateTextDelegate=handler;m_aEventSinkHelpers.Add(helper);}finally{System.Threading.Monitor.Exit(this);
 }
 }
 /// <summary>
-/// Removes at most one sink per call, the first whose UpdateText delegate equals h (same method and
-/// target), so a handler added twice needs two removes; a handler that was never added changes
-/// nothing.
+/// Removes at most one sink per call, the first whose UpdateText delegate equals handler (same
+/// method and target), so a handler added twice needs two removes; a handler that was never added
+/// changes nothing.
 /// </summary>
-public void remove_UpdateText(FALCONLib._DFalconEvents_UpdateTextEventHandler h){System.Threading.Monitor.Enter(this);
+public void remove_UpdateText(FALCONLib._DFalconEvents_UpdateTextEventHandler handler){System.Threading.Monitor.Enter(this);
 // A null list means nothing has been added since the last release, so there is nothing to
 // unadvise.
 try{if((m_aEventSinkHelpers==null))
 {return ;}
-// index holds the count before removal, so it is 1 only when the last sink is being removed.
+// count holds the number of sinks before removal, so it is 1 only when the last sink is being
+// removed.
 // Example: after two adds the count is 2, and removing one leaves the connection open; removing
 // the other sees 1, releases the connection point and drops the list.
-System.Int32 index=m_aEventSinkHelpers.Count;for(System.Int32 i=(int)0;(i<index);i++)
-{FALCONLib._DFalconEvents_SinkHelper s=(FALCONLib._DFalconEvents_SinkHelper)m_aEventSinkHelpers[i];if(((((object)s.m_UpdateTextDelegate)!=null)&&Equals(s.m_UpdateTextDelegate,h)))
-{m_aEventSinkHelpers.RemoveAt(i);m_ConnectionPoint.Unadvise(s.m_dwCookie);if((index==1))
-{System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);m_ConnectionPoint=(System.Runtime.InteropServices.ComTypes.IConnectionPoint)null;m_aEventSinkHelpers=null;}
+System.Int32 count=m_aEventSinkHelpers.Count;for(System.Int32 i=0;(i<count);i++)
+{FALCONLib._DFalconEvents_SinkHelper helper=(FALCONLib._DFalconEvents_SinkHelper)m_aEventSinkHelpers[i];if(helper.m_UpdateTextDelegate!=null&&Equals(helper.m_UpdateTextDelegate,handler))
+{m_aEventSinkHelpers.RemoveAt(i);m_ConnectionPoint.Unadvise(helper.m_dwCookie);if((count==1))
+{System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);m_ConnectionPoint=null;m_aEventSinkHelpers=null;}
 // The break is required: after RemoveAt the list is shorter or null, so the loop must not go on
 // with the old count.
 break;}
@@ -159,23 +160,23 @@ finally{System.Threading.Monitor.Exit(this);
 /// <summary>
 /// Works the same way as add_UpdateText, filling only the UpdateGraphics delegate on its new sink.
 /// </summary>
-public void add_UpdateGraphics(FALCONLib._DFalconEvents_UpdateGraphicsEventHandler h){System.Threading.Monitor.Enter(this);
+public void add_UpdateGraphics(FALCONLib._DFalconEvents_UpdateGraphicsEventHandler handler){System.Threading.Monitor.Enter(this);
 try{if((m_ConnectionPoint==null))
 {Init();}
-FALCONLib._DFalconEvents_SinkHelper s=new FALCONLib._DFalconEvents_SinkHelper();System.Int32 cookie=(int)0;m_ConnectionPoint.Advise(s,out cookie);s.m_dwCookie=cookie;s.m_UpdateGraphicsDelegate=h;m_aEventSinkHelpers.Add(s);}finally{System.Threading.Monitor.Exit(this);
+FALCONLib._DFalconEvents_SinkHelper helper=new FALCONLib._DFalconEvents_SinkHelper();m_ConnectionPoint.Advise(helper,out helper.m_dwCookie);helper.m_UpdateGraphicsDelegate=handler;m_aEventSinkHelpers.Add(helper);}finally{System.Threading.Monitor.Exit(this);
 }
 }
 /// <summary>
-/// Same rules as remove_UpdateText: it matches only sinks whose UpdateGraphics delegate equals h
-/// and removes the first one.
+/// Same rules as remove_UpdateText: it matches only sinks whose UpdateGraphics delegate equals
+/// handler and removes the first one.
 /// </summary>
-public void remove_UpdateGraphics(FALCONLib._DFalconEvents_UpdateGraphicsEventHandler h){System.Threading.Monitor.Enter(this);
+public void remove_UpdateGraphics(FALCONLib._DFalconEvents_UpdateGraphicsEventHandler handler){System.Threading.Monitor.Enter(this);
 try{if((m_aEventSinkHelpers==null))
 {return ;}
-System.Int32 index=m_aEventSinkHelpers.Count;for(System.Int32 i=(int)0;(i<index);i++)
-{FALCONLib._DFalconEvents_SinkHelper s=(FALCONLib._DFalconEvents_SinkHelper)m_aEventSinkHelpers[i];if(((((object)s.m_UpdateGraphicsDelegate)!=null)&&Equals(s.m_UpdateGraphicsDelegate,h)))
-{m_aEventSinkHelpers.RemoveAt(i);m_ConnectionPoint.Unadvise(s.m_dwCookie);if((index==1))
-{System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);m_ConnectionPoint=(System.Runtime.InteropServices.ComTypes.IConnectionPoint)null;m_aEventSinkHelpers=null;}
+System.Int32 count=m_aEventSinkHelpers.Count;for(System.Int32 i=0;(i<count);i++)
+{FALCONLib._DFalconEvents_SinkHelper helper=(FALCONLib._DFalconEvents_SinkHelper)m_aEventSinkHelpers[i];if(helper.m_UpdateGraphicsDelegate!=null&&Equals(helper.m_UpdateGraphicsDelegate,handler))
+{m_aEventSinkHelpers.RemoveAt(i);m_ConnectionPoint.Unadvise(helper.m_dwCookie);if((count==1))
+{System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);m_ConnectionPoint=null;m_aEventSinkHelpers=null;}
 break;}
 }
 }
@@ -185,23 +186,23 @@ finally{System.Threading.Monitor.Exit(this);
 /// <summary>
 /// Works the same way as add_UpdateText, filling only the UpdateTime delegate on its new sink.
 /// </summary>
-public void add_UpdateTime(FALCONLib._DFalconEvents_UpdateTimeEventHandler h){System.Threading.Monitor.Enter(this);
+public void add_UpdateTime(FALCONLib._DFalconEvents_UpdateTimeEventHandler handler){System.Threading.Monitor.Enter(this);
 try{if((m_ConnectionPoint==null))
 {Init();}
-FALCONLib._DFalconEvents_SinkHelper s=new FALCONLib._DFalconEvents_SinkHelper();System.Int32 cookie=(int)0;m_ConnectionPoint.Advise(s,out cookie);s.m_dwCookie=cookie;s.m_UpdateTimeDelegate=h;m_aEventSinkHelpers.Add(s);}finally{System.Threading.Monitor.Exit(this);
+FALCONLib._DFalconEvents_SinkHelper helper=new FALCONLib._DFalconEvents_SinkHelper();m_ConnectionPoint.Advise(helper,out helper.m_dwCookie);helper.m_UpdateTimeDelegate=handler;m_aEventSinkHelpers.Add(helper);}finally{System.Threading.Monitor.Exit(this);
 }
 }
 /// <summary>
-/// Matches only sinks whose UpdateTime delegate equals h; removing the last sink releases the
+/// Matches only sinks whose UpdateTime delegate equals handler; removing the last sink releases the
 /// connection point.
 /// </summary>
-public void remove_UpdateTime(FALCONLib._DFalconEvents_UpdateTimeEventHandler h){System.Threading.Monitor.Enter(this);
+public void remove_UpdateTime(FALCONLib._DFalconEvents_UpdateTimeEventHandler handler){System.Threading.Monitor.Enter(this);
 try{if((m_aEventSinkHelpers==null))
 {return ;}
-System.Int32 index=m_aEventSinkHelpers.Count;for(System.Int32 i=(int)0;(i<index);i++)
-{FALCONLib._DFalconEvents_SinkHelper s=(FALCONLib._DFalconEvents_SinkHelper)m_aEventSinkHelpers[i];if(((((object)s.m_UpdateTimeDelegate)!=null)&&Equals(s.m_UpdateTimeDelegate,h)))
-{m_aEventSinkHelpers.RemoveAt(i);m_ConnectionPoint.Unadvise(s.m_dwCookie);if((index==1))
-{System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);m_ConnectionPoint=(System.Runtime.InteropServices.ComTypes.IConnectionPoint)null;m_aEventSinkHelpers=null;}
+System.Int32 count=m_aEventSinkHelpers.Count;for(System.Int32 i=0;(i<count);i++)
+{FALCONLib._DFalconEvents_SinkHelper helper=(FALCONLib._DFalconEvents_SinkHelper)m_aEventSinkHelpers[i];if(helper.m_UpdateTimeDelegate!=null&&Equals(helper.m_UpdateTimeDelegate,handler))
+{m_aEventSinkHelpers.RemoveAt(i);m_ConnectionPoint.Unadvise(helper.m_dwCookie);if((count==1))
+{System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);m_ConnectionPoint=null;m_aEventSinkHelpers=null;}
 break;}
 }
 }
@@ -212,23 +213,23 @@ finally{System.Threading.Monitor.Exit(this);
 /// Works the same way as add_UpdateText, filling only the UpdateGraphicsXT delegate on its new
 /// sink.
 /// </summary>
-public void add_UpdateGraphicsXT(FALCONLib._DFalconEvents_UpdateGraphicsXTEventHandler h){System.Threading.Monitor.Enter(this);
+public void add_UpdateGraphicsXT(FALCONLib._DFalconEvents_UpdateGraphicsXTEventHandler handler){System.Threading.Monitor.Enter(this);
 try{if((m_ConnectionPoint==null))
 {Init();}
-FALCONLib._DFalconEvents_SinkHelper s=new FALCONLib._DFalconEvents_SinkHelper();System.Int32 cookie=(int)0;m_ConnectionPoint.Advise(s,out cookie);s.m_dwCookie=cookie;s.m_UpdateGraphicsXTDelegate=h;m_aEventSinkHelpers.Add(s);}finally{System.Threading.Monitor.Exit(this);
+FALCONLib._DFalconEvents_SinkHelper helper=new FALCONLib._DFalconEvents_SinkHelper();m_ConnectionPoint.Advise(helper,out helper.m_dwCookie);helper.m_UpdateGraphicsXTDelegate=handler;m_aEventSinkHelpers.Add(helper);}finally{System.Threading.Monitor.Exit(this);
 }
 }
 /// <summary>
-/// Matches only sinks whose UpdateGraphicsXT delegate equals h; the other three delegate kinds on
-/// other sinks are left alone.
+/// Matches only sinks whose UpdateGraphicsXT delegate equals handler; the other three delegate
+/// kinds on other sinks are left alone.
 /// </summary>
-public void remove_UpdateGraphicsXT(FALCONLib._DFalconEvents_UpdateGraphicsXTEventHandler h){System.Threading.Monitor.Enter(this);
+public void remove_UpdateGraphicsXT(FALCONLib._DFalconEvents_UpdateGraphicsXTEventHandler handler){System.Threading.Monitor.Enter(this);
 try{if((m_aEventSinkHelpers==null))
 {return ;}
-System.Int32 index=m_aEventSinkHelpers.Count;for(System.Int32 i=(int)0;(i<index);i++)
-{FALCONLib._DFalconEvents_SinkHelper s=(FALCONLib._DFalconEvents_SinkHelper)m_aEventSinkHelpers[i];if(((((object)s.m_UpdateGraphicsXTDelegate)!=null)&&Equals(s.m_UpdateGraphicsXTDelegate,h)))
-{m_aEventSinkHelpers.RemoveAt(i);m_ConnectionPoint.Unadvise(s.m_dwCookie);if((index==1))
-{System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);m_ConnectionPoint=(System.Runtime.InteropServices.ComTypes.IConnectionPoint)null;m_aEventSinkHelpers=null;}
+System.Int32 count=m_aEventSinkHelpers.Count;for(System.Int32 i=0;(i<count);i++)
+{FALCONLib._DFalconEvents_SinkHelper helper=(FALCONLib._DFalconEvents_SinkHelper)m_aEventSinkHelpers[i];if(helper.m_UpdateGraphicsXTDelegate!=null&&Equals(helper.m_UpdateGraphicsXTDelegate,handler))
+{m_aEventSinkHelpers.RemoveAt(i);m_ConnectionPoint.Unadvise(helper.m_dwCookie);if((count==1))
+{System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);m_ConnectionPoint=null;m_aEventSinkHelpers=null;}
 break;}
 }
 }
@@ -249,8 +250,8 @@ private System.Collections.ArrayList m_aEventSinkHelpers;
 /// </summary>
 private System.Runtime.InteropServices.ComTypes.IConnectionPoint m_ConnectionPoint;
 /// <summary>
-/// Calls Finalize through reflection and then suppresses finalization, so the garbage collector does not run that
-/// cleanup a second time.
+/// Calls Finalize through reflection and then suppresses finalization, so the garbage collector
+/// does not run that cleanup a second time.
 /// </summary>
 public void Dispose()
 {typeof(object).GetMethod("Finalize",System.Reflection.BindingFlags.NonPublic|System.Reflection.BindingFlags.Instance).Invoke(this,null);
