@@ -18,7 +18,7 @@ namespace BellaRo
     /// character ends the list as that attribute's string form requires. The DispIds here must stay
     /// equal to those in _DQuadaTra because both bind to the same native members.
     /// </summary>
-    [ComImport, TypeLibType((short) 0x22), Guid("3724373A-49BA-11D3-8649-00AA00A19667"), ClassInterface((short) 0), ComSourceInterfaces("BellaRo._DQuadaTraEvents\0\0")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FControl), Guid("3724373A-49BA-11D3-8649-00AA00A19667"), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("BellaRo._DQuadaTraEvents\0\0")]
     public class QuadaTraClass : _DQuadaTra, QuadaTra, _DQuadaTraEvents_Event
     {
         /// <summary>
@@ -160,7 +160,7 @@ namespace BellaRo
     /// Units returned by get__Item of PrireBexsClass or SelPrireBexsClass are typed as PrireBex,
     /// which this class implements.
     /// </summary>
-    [ComImport, TypeLibType((short) 2), Guid("37243751-49BA-11D3-8649-00AA00A19667"), ClassInterface((short) 0)]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("37243751-49BA-11D3-8649-00AA00A19667"), ClassInterface(ClassInterfaceType.None)]
     public class PrireBexClass : IPrireBex, PrireBex
     {
         [MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig), DispId(0x1d)]
@@ -197,7 +197,7 @@ namespace BellaRo
         public virtual extern short TextOrientation { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
     }
 
-    [ComImport, ClassInterface((short) 0), Guid("3724374E-49BA-11D3-8649-00AA00A19667"), TypeLibType((short) 2)]
+    [ComImport, ClassInterface(ClassInterfaceType.None), Guid("3724374E-49BA-11D3-8649-00AA00A19667"), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class PrireBexsClass : IPrireBexs, PrireBexs
     {
         /// <summary>
@@ -249,7 +249,7 @@ namespace BellaRo
     /// Start, Stop and Resume keep no state on the managed side, so calls in any order reach the
     /// control as made.
     /// </summary>
-    [ComImport, Guid("37243754-49BA-11D3-8649-00AA00A19667"), TypeLibType((short) 2), ClassInterface((short) 0)]
+    [ComImport, Guid("37243754-49BA-11D3-8649-00AA00A19667"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None)]
     public class PanningClass : IPanning, Panning
     {
         [MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig), DispId(11)]
@@ -274,7 +274,7 @@ namespace BellaRo
         public virtual extern bool WhiteFillEdge { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
     }
 
-    [ComImport, TypeLibType((short) 2), Guid("37243757-49BA-11D3-8649-00AA00A19667"), ClassInterface((short) 0)]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("37243757-49BA-11D3-8649-00AA00A19667"), ClassInterface(ClassInterfaceType.None)]
     public class PointsClass : IPoints, Points
     {
         /// <summary>
@@ -290,7 +290,7 @@ namespace BellaRo
     /// None of these operations takes a target, so each one acts on whatever this collection holds
     /// at the time of the call.
     /// </summary>
-    [ComImport, ClassInterface((short) 0), TypeLibType((short) 2), Guid("3724375D-49BA-11D3-8649-00AA00A19667")]
+    [ComImport, ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("3724375D-49BA-11D3-8649-00AA00A19667")]
     public class SelPrireBexsClass : ISelPrireBexs, SelPrireBexs
     {
         [DispId(13), MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig)]
@@ -381,7 +381,7 @@ namespace BellaRo
     /// Calls through this interface are bound to the native member by DispId, so each id must match
     /// the one on QuadaTraClass for the same method.
     /// </summary>
-    [ComImport, TypeLibType((short) 4112), Guid("37243738-49BA-11D3-8649-00AA00A19667"), InterfaceType((short) 2)]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FHidden), Guid("37243738-49BA-11D3-8649-00AA00A19667"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _DQuadaTra
     {
         [MethodImpl(MethodImplOptions.InternalCall | MethodImplOptions.PreserveSig), DispId(-552)]
@@ -501,7 +501,7 @@ namespace BellaRo
     /// The control calls this outgoing interface, and the runtime matches each incoming call to a
     /// method here by its DispId.
     /// </summary>
-    [ComImport, TypeLibType((short) 0x1000), Guid("37243739-49BA-11D3-8649-00AA00A19667"), InterfaceType((short) 2)]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FDispatchable), Guid("37243739-49BA-11D3-8649-00AA00A19667"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _DQuadaTraEvents
     {
         /// <summary>

@@ -46,11 +46,11 @@ namespace BellaRo
         /// Forwards the unit name reported by the control, unchanged, to the handler if one is set;
         /// with no handler the call is silently dropped.
         /// </summary>
-        public void UnitClicked(string a)
+        public void UnitClicked(string strName)
         {
             if (this.m_UnitClickedDelegate != null)
             {
-                this.m_UnitClickedDelegate(a);
+                this.m_UnitClickedDelegate(strName);
                 return;
             }
         }
@@ -68,11 +68,11 @@ namespace BellaRo
         /// The two shorts are passed straight through in the same order the control sent them;
         /// nothing is scaled or checked here.
         /// </summary>
-        public void ClickXY(short a, short b)
+        public void ClickXY(short x, short y)
         {
             if (this.m_ClickXYDelegate != null)
             {
-                this.m_ClickXYDelegate(a, b);
+                this.m_ClickXYDelegate(x, y);
                 return;
             }
         }
@@ -99,11 +99,11 @@ namespace BellaRo
         /// Same pass-through shape as ClickXY, so right-click handlers receive the control's two
         /// short values untouched.
         /// </summary>
-        public void RightClick(short a, short b)
+        public void RightClick(short x, short y)
         {
             if (this.m_RightClickDelegate != null)
             {
-                this.m_RightClickDelegate(a, b);
+                this.m_RightClickDelegate(x, y);
                 return;
             }
         }
@@ -112,11 +112,11 @@ namespace BellaRo
         /// Hover events carry a string from the control and are forwarded only when this helper
         /// holds a hover delegate.
         /// </summary>
-        public void HoverOver(string a)
+        public void HoverOver(string unit)
         {
             if (this.m_HoverOverDelegate != null)
             {
-                this.m_HoverOverDelegate(a);
+                this.m_HoverOverDelegate(unit);
                 return;
             }
         }
@@ -156,14 +156,12 @@ namespace BellaRo
         /// </summary>
         private void Init()
         {
-            IConnectionPoint point = null;
-            // Fixed interface ID, built from raw bytes and passed by reference to
+            // The id of the outgoing _DQuadaTraEvents interface, passed by reference to
             // FindConnectionPoint to pick which outgoing interface to connect to.
-            Guid guid = new Guid(new byte[] {0x39, 0x37, 0x24, 0x37, 0xba, 0x49, 0xd3, 0x11, 0x86, 0x49, 0, 170, 0, 0xa1, 150, 0x67});
+            Guid guid = typeof(_DQuadaTraEvents).GUID;
             // If the container has no such connection point, the COM call fails and the exception
             // leaves the add_ method without any helper being stored.
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref guid, out point);
-            this.m_ConnectionPoint = (IConnectionPoint) point;
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref guid, out this.m_ConnectionPoint);
             // A fresh list replaces any earlier one, which is fine because Init runs only when the
             // connection point was released together with its list.
             this.m_aEventSinkHelpers = new ArrayList();
@@ -181,7 +179,6 @@ namespace BellaRo
             Monitor.Enter(this);
             try
             {
-                int num;
                 // Lazy connection: the control is not touched until the first handler of any kind
                 // is added.
                 if (this.m_ConnectionPoint == null)
@@ -194,8 +191,7 @@ namespace BellaRo
                 // Advise is called before the delegate is set, so an event the control fires in
                 // between reaches a helper with no handler and is dropped. If Advise throws, the
                 // helper is never stored.
-                this.m_ConnectionPoint.Advise(helper, out num);
-                helper.m_dwCookie = num;
+                this.m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_UnitClickedDelegate = handler;
                 // Stored so the remove_ methods can find the helper by its delegate and get back
                 // the cookie.
@@ -271,14 +267,12 @@ namespace BellaRo
             Monitor.Enter(this);
             try
             {
-                int num;
                 if (this.m_ConnectionPoint == null)
                 {
                     this.Init();
                 }
                 _DQuadaTraEvents_SinkHelper helper = new _DQuadaTraEvents_SinkHelper();
-                this.m_ConnectionPoint.Advise(helper, out num);
-                helper.m_dwCookie = num;
+                this.m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_ClickDelegate = handler;
                 this.m_aEventSinkHelpers.Add(helper);
             }
@@ -332,14 +326,12 @@ namespace BellaRo
             Monitor.Enter(this);
             try
             {
-                int num;
                 if (this.m_ConnectionPoint == null)
                 {
                     this.Init();
                 }
                 _DQuadaTraEvents_SinkHelper helper = new _DQuadaTraEvents_SinkHelper();
-                this.m_ConnectionPoint.Advise(helper, out num);
-                helper.m_dwCookie = num;
+                this.m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_ClickXYDelegate = handler;
                 this.m_aEventSinkHelpers.Add(helper);
             }
@@ -393,14 +385,12 @@ namespace BellaRo
             Monitor.Enter(this);
             try
             {
-                int num;
                 if (this.m_ConnectionPoint == null)
                 {
                     this.Init();
                 }
                 _DQuadaTraEvents_SinkHelper helper = new _DQuadaTraEvents_SinkHelper();
-                this.m_ConnectionPoint.Advise(helper, out num);
-                helper.m_dwCookie = num;
+                this.m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_ZoomChangedDelegate = handler;
                 this.m_aEventSinkHelpers.Add(helper);
             }
@@ -454,14 +444,12 @@ namespace BellaRo
             Monitor.Enter(this);
             try
             {
-                int num;
                 if (this.m_ConnectionPoint == null)
                 {
                     this.Init();
                 }
                 _DQuadaTraEvents_SinkHelper helper = new _DQuadaTraEvents_SinkHelper();
-                this.m_ConnectionPoint.Advise(helper, out num);
-                helper.m_dwCookie = num;
+                this.m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_OnPanDelegate = handler;
                 this.m_aEventSinkHelpers.Add(helper);
             }
@@ -514,14 +502,12 @@ namespace BellaRo
             Monitor.Enter(this);
             try
             {
-                int num;
                 if (this.m_ConnectionPoint == null)
                 {
                     this.Init();
                 }
                 _DQuadaTraEvents_SinkHelper helper = new _DQuadaTraEvents_SinkHelper();
-                this.m_ConnectionPoint.Advise(helper, out num);
-                helper.m_dwCookie = num;
+                this.m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_RightClickDelegate = handler;
                 this.m_aEventSinkHelpers.Add(helper);
             }
@@ -575,14 +561,12 @@ namespace BellaRo
             Monitor.Enter(this);
             try
             {
-                int num;
                 if (this.m_ConnectionPoint == null)
                 {
                     this.Init();
                 }
                 _DQuadaTraEvents_SinkHelper helper = new _DQuadaTraEvents_SinkHelper();
-                this.m_ConnectionPoint.Advise(helper, out num);
-                helper.m_dwCookie = num;
+                this.m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_HoverOverDelegate = handler;
                 this.m_aEventSinkHelpers.Add(helper);
             }
@@ -644,11 +628,11 @@ namespace BellaRo
     }
 
     /// <summary>
-    /// InterfaceType 2 is ComInterfaceType.InterfaceIsIDispatch and TypeLibType 0x1000 is
-    /// FDispatchable. Calls therefore go through IDispatch using the DispId on each method, so the
-    /// DispIds must keep matching the control, while method order here does not matter.
+    /// These are dispatch interfaces (InterfaceIsIDispatch, FDispatchable). Calls therefore go
+    /// through IDispatch using the DispId on each method, so the DispIds must keep matching the
+    /// control, while method order here does not matter.
     /// </summary>
-    [ComImport, TypeLibType(0x1000), Guid("3724374F-49BA-11D3-8649-00AA00A19667"), InterfaceType((short) 2)]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FDispatchable), Guid("3724374F-49BA-11D3-8649-00AA00A19667"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface IPrireBex
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(29)]
@@ -688,7 +672,7 @@ namespace BellaRo
         short TextOrientation { get; set; }
     }
 
-    [ComImport, Guid("3724374C-49BA-11D3-8649-00AA00A19667"), InterfaceType((short) 2), TypeLibType(0x1000)]
+    [ComImport, Guid("3724374C-49BA-11D3-8649-00AA00A19667"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FDispatchable)]
     public interface IPrireBexs
     {
         /// <summary>
@@ -743,7 +727,7 @@ namespace BellaRo
     /// Commands for running a pan path; each is a bare dispatch call with no arguments or result,
     /// so any failure shows only as a COM exception.
     /// </summary>
-    [ComImport, Guid("37243752-49BA-11D3-8649-00AA00A19667"), TypeLibType(0x1000), InterfaceType((short) 2)]
+    [ComImport, Guid("37243752-49BA-11D3-8649-00AA00A19667"), TypeLibType(TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface IPanning
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(7)]
@@ -771,7 +755,7 @@ namespace BellaRo
     /// <summary>
     /// The index is a plain int here, unlike the VARIANT index in IPrireBexs and ISelPrireBexs.
     /// </summary>
-    [ComImport, InterfaceType((short) 2), TypeLibType(0x1000), Guid("37243755-49BA-11D3-8649-00AA00A19667")]
+    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FDispatchable), Guid("37243755-49BA-11D3-8649-00AA00A19667")]
     public interface IPoints
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(0)]
@@ -783,7 +767,7 @@ namespace BellaRo
     /// Commands that act on the control's current selection. Several of them return bool, so a
     /// false result is the only sign the control did nothing.
     /// </summary>
-    [ComImport, Guid("3724375B-49BA-11D3-8649-00AA00A19667"), TypeLibType(0x1000), InterfaceType((short) 2)]
+    [ComImport, Guid("3724375B-49BA-11D3-8649-00AA00A19667"), TypeLibType(TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface ISelPrireBexs
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(0)]
