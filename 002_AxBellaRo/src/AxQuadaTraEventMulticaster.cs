@@ -11,7 +11,6 @@ using System.ComponentModel.Design;
 using System.Runtime.InteropServices;
 using System.Windows.Forms;
 using System.Windows.Forms.Design;
-using AxHost = System.Windows.Forms.AxHost;
 
 namespace AxBellaRo
 {
@@ -75,39 +74,32 @@ namespace AxBellaRo
 		
 		public virtual void UnitClicked(string strName)
 		{
-			_DQuadaTraEvents_UnitClickedEvent e = new _DQuadaTraEvents_UnitClickedEvent(strName);
-			parent.RaiseOnUnitClicked(parent, e);
+			parent.RaiseOnUnitClicked(parent, new _DQuadaTraEvents_UnitClickedEvent(strName));
 		}
 		public virtual void Click()
 		{
 			// A new EventArgs is created on each call instead of sharing one instance.
-			System.EventArgs e = new System.EventArgs();
-			parent.RaiseOnClickEvent(parent, e);
+			parent.RaiseOnClickEvent(parent, new System.EventArgs());
 		}
 		public virtual void ClickXY(short x,short y)
 		{
-			_DQuadaTraEvents_ClickXYEvent e = new _DQuadaTraEvents_ClickXYEvent(x,y);
-			parent.RaiseOnClickXY(parent, e);
+			parent.RaiseOnClickXY(parent, new _DQuadaTraEvents_ClickXYEvent(x,y));
 		}
 		public virtual void ZoomChanged()
 		{
-			System.EventArgs e = new System.EventArgs();
-			parent.RaiseOnZoomChanged(parent, e);
+			parent.RaiseOnZoomChanged(parent, new System.EventArgs());
 		}
 		public virtual void OnPan()
 		{
-			System.EventArgs e = new System.EventArgs();
-			parent.RaiseOnOnPan(parent, e);
+			parent.RaiseOnOnPan(parent, new System.EventArgs());
 		}
 		public virtual void RightClick(short x,short y)
 		{
-			_DQuadaTraEvents_RightClickEvent e = new _DQuadaTraEvents_RightClickEvent(x,y);
-			parent.RaiseOnRightClick(parent, e);
+			parent.RaiseOnRightClick(parent, new _DQuadaTraEvents_RightClickEvent(x,y));
 		}
 		public virtual void HoverOver(string unit)
 		{
-			_DQuadaTraEvents_HoverOverEvent e = new _DQuadaTraEvents_HoverOverEvent(unit);
-			parent.RaiseOnHoverOver(parent, e);
+			parent.RaiseOnHoverOver(parent, new _DQuadaTraEvents_HoverOverEvent(unit));
 		}
 	}
 	/// <summary>
