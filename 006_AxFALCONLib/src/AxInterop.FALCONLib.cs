@@ -176,8 +176,7 @@ namespace AxFALCONLib
             {
                 throw new AxHost.InvalidActiveXStateException("Open", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            short num = this.ocx.Open();
-            return num;
+            return this.ocx.Open();
         }
 
         public virtual void AboutBox()
@@ -366,20 +365,17 @@ namespace AxFALCONLib
 
         public virtual void UpdateText(string eventText)
         {
-            AxFALCONLib._DFalconEvents_UpdateTextEvent e = new AxFALCONLib._DFalconEvents_UpdateTextEvent(eventText);
-            this.parent.RaiseOnUpdateText(this.parent, e);
+            this.parent.RaiseOnUpdateText(this.parent, new AxFALCONLib._DFalconEvents_UpdateTextEvent(eventText));
         }
 
         public virtual void UpdateGraphics(string strSection, string strUnit, string strLetter, short iFlags)
         {
-            AxFALCONLib._DFalconEvents_UpdateGraphicsEvent e = new AxFALCONLib._DFalconEvents_UpdateGraphicsEvent(strSection, strUnit, strLetter, iFlags);
-            this.parent.RaiseOnUpdateGraphics(this.parent, e);
+            this.parent.RaiseOnUpdateGraphics(this.parent, new AxFALCONLib._DFalconEvents_UpdateGraphicsEvent(strSection, strUnit, strLetter, iFlags));
         }
 
         public virtual void UpdateTime(string strTime)
         {
-            AxFALCONLib._DFalconEvents_UpdateTimeEvent e = new AxFALCONLib._DFalconEvents_UpdateTimeEvent(strTime);
-            this.parent.RaiseOnUpdateTime(this.parent, e);
+            this.parent.RaiseOnUpdateTime(this.parent, new AxFALCONLib._DFalconEvents_UpdateTimeEvent(strTime));
         }
 
         /// <summary>
@@ -388,8 +384,7 @@ namespace AxFALCONLib
         /// </summary>
         public virtual void UpdateGraphicsXT(short iFlags, string strUnitId)
         {
-            AxFALCONLib._DFalconEvents_UpdateGraphicsXTEvent e = new AxFALCONLib._DFalconEvents_UpdateGraphicsXTEvent(iFlags, strUnitId);
-            this.parent.RaiseOnUpdateGraphicsXT(this.parent, e);
+            this.parent.RaiseOnUpdateGraphicsXT(this.parent, new AxFALCONLib._DFalconEvents_UpdateGraphicsXTEvent(iFlags, strUnitId));
         }
     }
 
