@@ -50,29 +50,10 @@ namespace SALTLICLib
         /// </summary>
         private void Init()
         {
-            System.Runtime.InteropServices.ComTypes.IConnectionPoint pcp = null;
-            // These sixteen bytes go straight to the Guid(byte[]) constructor as the interface id
-            // passed to FindConnectionPoint; changing any byte changes which connection point is
-            // requested.
-            System.Guid _Guid = new System.Guid(new byte[] {
-                        214,
-                        229,
-                        147,
-                        0,
-                        17,
-                        45,
-                        212,
-                        17,
-                        131,
-                        77,
-                        0,
-                        170,
-                        0,
-                        161,
-                        150,
-                        103});
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref _Guid, out pcp);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(pcp));
+            // The id of the outgoing _DSaltLicEvents interface, passed to FindConnectionPoint as
+            // the interface whose connection point is requested.
+            System.Guid guid = typeof(_DSaltLicEvents).GUID;
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref guid, out this.m_ConnectionPoint);
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
         
