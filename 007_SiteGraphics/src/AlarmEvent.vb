@@ -47,17 +47,14 @@ Public Class AlarmEvent
     ''' </summary>
     Public Function Text() As String Implements SgEvent.Text
         Dim areaName As String
-        Dim s1 As String
-        Dim s2 As String
-        Dim s3 As String
-        s1 = "11,"
-        s2 = "14,"
-        s3 = "12,"
+        Dim normColor As String
+        Dim colorFlag As String
+        normColor = "11,"
+        colorFlag = "12,"
         Dim t As String = ""
         ' The two defaults mean different things: "*unknown*" stays when a lookup throws, while
         ' "N/A" below means no usable id (zero or negative) was given.
         areaName = "*unknown*"
-        Dim u As String
         Dim unitName As String = "*unknown*"
         Dim userName As String = "*unknown*"
 
@@ -90,7 +87,7 @@ Public Class AlarmEvent
 
         ' Every case starts from "12,". Cases 25 to 35 overwrite it with "11," before appending
         ' their text.
-        t = s3
+        t = colorFlag
 
 
         Select Case m_type
@@ -175,42 +172,42 @@ Public Class AlarmEvent
             ' "11,Area Alarm Silenced Unt:N/A Area:*unknown*".
             Case 25
                 'Events Ack:  "Area Alarm Silenced Unt:ssssssss Area:ssssssssssssssss"
-                t = s1
+                t = normColor
                 t = t & "Area Alarm Silenced Unt:" & unitName & " Area:" & areaName
             ' Codes 26 and 28 have no case and reach the unrecognized branch.
             Case 27
                 'Events Ack:  "Area Alarm Cleared  Unt:ssssssss Area:ssssssssssssssss"
-                t = s1
+                t = normColor
                 t = t & "Area Alarm Cleared  Unt:" & unitName & " Area:" & areaName
             Case 29
                 'Events Ack:  "Unit Alarm Disabled Unt:ssssssss Area:ssssssssssssssss User:ssssssssss"
-                t = s1
+                t = normColor
                 t = t & "Unit Alarm Disabled Unt:" & unitName & " Area:" & areaName & " User:" & userName
             Case 30
                 'Events Ack:  "Unit Alarm Enabled  Unt:ssssssss Area:ssssssssssssssss User:ssssssssss"
-                t = s1
+                t = normColor
                 t = t & "Unit Alarm Enabled  Unt:" & unitName & " Area:" & areaName & " User:" & userName
             Case 31
                 'Events Ack:  "Unit Alarm Rearmed  Unt:ssssssss Area:ssssssssssssssss"
-                t = s1
+                t = normColor
                 t = t & "Unit Alarm Rearmed  Unt:" & unitName & " Area:" & areaName
             ' Codes 32, 33 and 34 produce the same lines as 29, 30 and 31, including the "11,"
             ' prefix.
             Case 32
                 'Events Ack:  "Unit Alarm Disabled Unt:ssssssss Area:ssssssssssssssss User:ssssssssss"
-                t = s1
+                t = normColor
                 t = t & "Unit Alarm Disabled Unt:" & unitName & " Area:" & areaName & " User:" & userName
             Case 33
                 'Events Ack:  "Unit Alarm Enabled  Unt:ssssssss Area:ssssssssssssssss User:ssssssssss"
-                t = s1
+                t = normColor
                 t = t & "Unit Alarm Enabled  Unt:" & unitName & " Area:" & areaName & " User:" & userName
             Case 34
                 'Events Ack:  "Unit Alarm Rearmed  Unt:ssssssss Area:ssssssssssssssss"
-                t = s1
+                t = normColor
                 t = t & "Unit Alarm Rearmed  Unt:" & unitName & " Area:" & areaName
             Case 35
                 'Events Ack:  "Unit Alarm Cleared  Unt:ssssssss Area:ssssssssssssssss"
-                t = s1
+                t = normColor
                 t = t & "Unit Alarm Cleared  Unt:" & unitName & " Area:" & areaName
             ' From 36 on, the prefix is again "12,", because t still holds the value set before
             ' the Select.
@@ -239,11 +236,10 @@ Public Class AlarmEvent
             ' Any other code, including 0 from a missing or unreadable eventtype, yields a line
             ' such as "12,Unrecognized Alarm Event: 0".
             Case Else
-                t = s3 & "Unrecognized Alarm Event: " & m_type.ToString
+                t = colorFlag & "Unrecognized Alarm Event: " & m_type.ToString
         End Select
 
         ' Every path has set a prefix, so the returned line is never empty.
-        u = t
-        Return u
+        Return t
     End Function
 End Class

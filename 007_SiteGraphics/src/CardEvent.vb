@@ -36,14 +36,13 @@ Public Class CardEvent
     End Sub
 
     Public Function Text() As String Implements SgEvent.Text
-        Dim s1 As String
+        Dim normColor As String
         Dim cardNumber As String
-        Dim s2 As String
-        s1 = "11,"
-        s2 = "12,"
+        Dim colorFlag As String
+        normColor = "11,"
+        colorFlag = "12,"
         Dim t As String = ""
         cardNumber = "*unknown*"
-        Dim u As String
         Dim userName As String = "*unknown*"
 
         ' If either lookup throws, its name keeps the "*unknown*" default and the line is still
@@ -58,7 +57,7 @@ Public Class CardEvent
         End Try
         ' Every recognized code keeps this "11," prefix; only the Case Else path replaces it with
         ' "12,".
-        t = s1
+        t = normColor
 
         Select Case m_type
             Case 1
@@ -112,9 +111,8 @@ Public Class CardEvent
             ' For example, code 99 gives "12,Unrecognized Card Event: 99", with no card or user
             ' name.
             Case Else
-                t = s2 & "Unrecognized Card Event: " & m_type.ToString
+                t = colorFlag & "Unrecognized Card Event: " & m_type.ToString
         End Select
-        u = t
-        Return u
+        Return t
     End Function
 End Class

@@ -51,7 +51,6 @@ Public Class ElevatorEvent
             Case Else
                 temp = sID_ErrorMessage & "Unrecognized Elevator Event: " & Me.m_type.ToString
         End Select
-        Dim result As String = temp
-        Return result
+        Return temp
     End Function
 End Class

@@ -85,7 +85,6 @@ Public Class HostEvent
         Dim unitStr As String
         Dim areaStr As String
         Dim userStr As String
-        Dim txtStr As String
         Dim normColor As String
         Dim colorFlag As String
         Dim resultStr As String
@@ -162,9 +161,8 @@ Public Class HostEvent
                 resultStr = colorFlag & "Unrecognized Host Event: " & CStr(m_type)
         End Select
 
-        txtStr = resultStr
         ' return result
-        Text = txtStr
+        Text = resultStr
         '
     End Function
 
@@ -214,7 +212,6 @@ Public Class InputEvent
         '======================================
         Dim unitStr As String
         Dim areaStr As String
-        Dim txtStr As String
         Dim normColor As String
         Dim colorFlag As String
         Dim resultStr As String
@@ -299,9 +296,8 @@ Public Class InputEvent
                 resultStr = colorFlag & "Unrecognized Input Event: " & CStr(m_type)
         End Select
 
-        txtStr = resultStr
         ' return result
-        Text = txtStr
+        Text = resultStr
         '
     End Function
 End Class

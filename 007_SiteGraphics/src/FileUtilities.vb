@@ -144,7 +144,6 @@ Module FileUtilities
     ''' </summary>
     Public Function PromptForOpenFileName(Optional ByRef StartPath As Object = Nothing, Optional ByRef Ext As Object = Nothing, Optional ByRef Title As Object = Nothing) As String
         Dim msaof As MSA_OPENFILENAME
-        Dim tmpresult As String
 
         msaof = New MSA_OPENFILENAME
         If IsNothing(Title) Then
@@ -166,8 +165,7 @@ Module FileUtilities
         MSA_GetOpenFileName(msaof)
         ' strFullPathReturned is set only when the dialog succeeds; after a cancel it is still
         ' Nothing, and Trim turns it into an empty string.
-        tmpresult = Trim(msaof.strFullPathReturned)
-        Return tmpresult
+        Return Trim(msaof.strFullPathReturned)
     End Function
 
     ''' <summary>
@@ -176,7 +174,6 @@ Module FileUtilities
     ''' </summary>
     Public Function PromptForSaveFileName(Optional ByRef StartPath As Object = Nothing, Optional ByRef DefaultFileName As Object = Nothing, Optional ByRef Ext As Object = Nothing, Optional ByRef Title As Object = Nothing) As String
         Dim msaof As MSA_OPENFILENAME
-        Dim tmpresult As String
         msaof = New MSA_OPENFILENAME
         If IsNothing(Title) Then
             msaof.strDialogTitle = "Save File"
@@ -196,8 +193,7 @@ Module FileUtilities
         ' hide-read-only flag on top of this.
         msaof.lngFlags = OFN_OVERWRITEPROMPT
         MSA_GetSaveFileName(msaof)
-        tmpresult = Trim(msaof.strFullPathReturned)
-        Return tmpresult
+        Return Trim(msaof.strFullPathReturned)
     End Function
 
     Private Function MSA_CreateFilterString(ByVal ParamArray varFilt() As Object) As String

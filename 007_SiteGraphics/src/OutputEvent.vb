@@ -61,13 +61,13 @@ Public Class OutputEvent
 
         ' Every matched type starts with the "11," prefix; only the Case Else path uses "12,"
         ' instead.
-        Dim MD As String = "11,"
-        Dim AI As String = "12,"
+        Dim normColor As String = "11,"
+        Dim colorFlag As String = "12,"
 
         Dim strOutput As String = ""
         Dim strInput As String = "*unknown*"
 
-        strOutput = MD
+        strOutput = normColor
         Select Case m_type
 
             Case OutputEventTypes.relayOnByHost
@@ -138,7 +138,7 @@ Public Class OutputEvent
             Case Else
                 ' Replaces the prefix rather than appending to it, so if type 99 matched no case
                 ' the result would be "12,Unrecognized Output Event: 99".
-                strOutput = AI & "Unrecognized Output Event: " & m_type.ToString
+                strOutput = colorFlag & "Unrecognized Output Event: " & m_type.ToString
         End Select
 
         Text = strOutput

@@ -36,10 +36,10 @@ Public Class RemoteEvent
     ''' it with "12," and the raw number.
     ''' </summary>
     Public Function Text() As String Implements SgEvent.Text
-        Dim t1 As String = "11,"
-        Dim t2 As String = "12,"
+        Dim normColor As String = "11,"
+        Dim colorFlag As String = "12,"
         Dim tx As String = ""
-        tx = t1
+        tx = normColor
         Select Case m_type
             Case 3
                 tx &= "Deviced Tampered"
@@ -72,7 +72,7 @@ Public Class RemoteEvent
             Case 16
                 tx &= "Door Locked by Time Schedule"
             Case Else
-                tx = t2 & "Unrecognized Remote Device Event: " & m_type.ToString
+                tx = colorFlag & "Unrecognized Remote Device Event: " & m_type.ToString
         End Select
         Return tx
     End Function

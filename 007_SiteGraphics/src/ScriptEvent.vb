@@ -26,10 +26,10 @@ Public Class ScriptEvent
     End Sub
 
     Public Function Text() As String Implements SgEvent.Text
-        Dim t1 As String = "11,"
-        Dim t2 As String = "12,"
+        Dim normColor As String = "11,"
+        Dim colorFlag As String = "12,"
         Dim tx As String = ""
-        tx = t1
+        tx = normColor
         Select Case m_type
             Case 1
                 tx &= "Script Loaded"
@@ -42,7 +42,7 @@ Public Class ScriptEvent
             Case 5
                 tx &= "Scrpt Line DeAct:" & m_line.ToString
             Case Else
-                tx = t2 & "Unrecognized Script Event: " & m_type.ToString
+                tx = colorFlag & "Unrecognized Script Event: " & m_type.ToString
         End Select
         Return tx
     End Function

@@ -14,7 +14,6 @@ Public Class SgAreas
         m_Areas.Add(id, name)
     End Sub
     Public Function GetArea(ByVal id As Integer) As String
-        Dim AreaName As String = m_Areas(id).ToString
-        Return AreaName
+        Return m_Areas(id).ToString
     End Function
 End Class

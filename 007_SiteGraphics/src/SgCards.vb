@@ -14,7 +14,6 @@ Public Class SgCards
         m_Cards.Add(id, name)
     End Sub
     Public Function GetCard(ByVal id As Integer) As String
-        Dim CardName As String = m_Cards(id).ToString
-        Return CardName
+        Return m_Cards(id).ToString
     End Function
 End Class

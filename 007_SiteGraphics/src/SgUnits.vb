@@ -14,7 +14,6 @@ Public Class SgUnits
         m_Units.Add(id, name)
     End Sub
     Public Function GetUnit(ByVal id As Integer) As String
-        Dim UnitName As String = m_Units(id).ToString
-        Return UnitName
+        Return m_Units(id).ToString
     End Function
 End Class

@@ -14,7 +14,6 @@ Public Class SgUsers
         m_Users.Add(id, name)
     End Sub
     Public Function GetUser(ByVal id As Integer) As String
-        Dim UserName As String = m_Users(id).ToString
-        Return UserName
+        Return m_Users(id).ToString
     End Function
 End Class

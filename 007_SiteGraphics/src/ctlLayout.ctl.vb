@@ -949,7 +949,7 @@ Error_:
     End Sub
 	
     ''' <summary>
-    ''' Fits the whole drawing in the view, then sets QuadaTra's DrawShape tool state to 8.
+    ''' Fits the whole drawing in the view, then sets QuadaTra's DrawShape tool to TOOL_PRINTWINDOW.
     ''' fraControls_Resize keeps this button hidden and disabled at every layout of the controls
     ''' frame.
     ''' </summary>
@@ -957,7 +957,7 @@ Error_:
         StopPathPan()
         ResetTimeout()
         QuadaTra.ZoomExtents()
-        QuadaTra.DrawShape = CType(8, BellaRo.TOOL_STATE)
+        QuadaTra.DrawShape = BellaRo.TOOL_STATE.TOOL_PRINTWINDOW
     End Sub
 	
     Private Sub cmdShowLabels_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles cmdShowLabels.Click
@@ -1333,7 +1333,7 @@ Error_:
 
             ' With a 100 px controls frame, a control narrower than 400 px hides the frame and
             ' gives the log the full width.
-            If CInt(Me.ClientRectangle.Width) < fraControls.Width + 300 Then
+            If Me.ClientRectangle.Width < fraControls.Width + 300 Then
                 fraControls.Visible = False
                 fraControls.Enabled = False
                 fraControls.SetBounds(0, 0, 0, 0, System.Windows.Forms.BoundsSpecified.Location)
