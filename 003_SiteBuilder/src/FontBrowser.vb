@@ -108,13 +108,12 @@ Partial Friend Class FontBrowser
 		Dim curFont As System.Drawing.Font = lblFont.Font
 		' The fore colour is turned into an OLE integer so it can be passed by reference into
 		' SelectFont.
-		Dim Color_Renamed As Integer = System.Drawing.ColorTranslator.ToOle(MyBase.ForeColor)
-		Dim ret As Boolean = SelectFont(curFont, -1, -1, Color_Renamed)
+		Dim oleColor As Integer = System.Drawing.ColorTranslator.ToOle(MyBase.ForeColor)
 		' When the dialog is cancelled, SelectFont returns False and nothing changes, so no Change
 		' event is raised.
-		If ret Then
+		If SelectFont(curFont, -1, -1, oleColor) Then
 			lblFont.Font = curFont
-            MyBase.ForeColor = System.Drawing.ColorTranslator.FromOle(Color_Renamed)
+            MyBase.ForeColor = System.Drawing.ColorTranslator.FromOle(oleColor)
 			' The label's text is reset to the new font's name so that the displayed name always
 			' matches the font it is drawn in.
 			lblFont.Text = lblFont.Font.Name

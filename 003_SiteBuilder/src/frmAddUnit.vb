@@ -74,12 +74,11 @@ Friend Class frmAddUnit
     End Property
 
     ''' <summary>
-    ''' A CheckState of 1 means Checked. Only then are the unit count and step fields shown and
-    ''' enabled.
+    ''' Only when the box is Checked are the unit count and step fields shown and enabled.
     ''' </summary>
     Private Sub chkMultiples_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkMultiples.CheckStateChanged
         'multiples is on
-        If chkMultiples.CheckState = 1 Then
+        If chkMultiples.CheckState = CheckState.Checked Then
             m_fMultiples = True
         Else
             m_fMultiples = False
@@ -96,7 +95,7 @@ Friend Class frmAddUnit
 
     Private Sub chkPolygon_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkPolygon.CheckStateChanged
         'polygon is on
-        If chkPolygon.CheckState = 1 Then
+        If chkPolygon.CheckState = CheckState.Checked Then
             m_fPolygon = True
         Else
             m_fPolygon = False
@@ -137,7 +136,7 @@ Friend Class frmAddUnit
 
         ' The multiple flag is recomputed from the box and the count. For example, a ticked box
         ' with "1" gives False, "3" gives True, and "x" gives False.
-        If ((txtNumberOfUnits.Text <> "") And IsNumeric(txtNumberOfUnits.Text)) And chkMultiples.CheckState = 1 Then
+        If ((txtNumberOfUnits.Text <> "") And IsNumeric(txtNumberOfUnits.Text)) And chkMultiples.CheckState = CheckState.Checked Then
             'the user is doing multiple units
             If (Val(txtNumberOfUnits.Text)) > 1 Then
                 m_fMultiples = True
@@ -149,7 +148,7 @@ Friend Class frmAddUnit
         End If
 
         ' The polygon flag works the same way, so a sides value of "2" keeps it True.
-        If (txtNumberOfSides.Text <> "") And IsNumeric(txtNumberOfSides.Text) And chkPolygon.CheckState = 1 Then
+        If (txtNumberOfSides.Text <> "") And IsNumeric(txtNumberOfSides.Text) And chkPolygon.CheckState = CheckState.Checked Then
             'the user is doing a polygon
             If (Val(txtNumberOfSides.Text)) > 1 Then
                 m_fPolygon = True
@@ -181,18 +180,18 @@ Friend Class frmAddUnit
         Me.Icon = My.Resources.SiteBuilder
 
         If m_fMultiples Then
-            chkMultiples.CheckState = 1
+            chkMultiples.CheckState = CheckState.Checked
         Else
-            chkMultiples.CheckState = 0
+            chkMultiples.CheckState = CheckState.Unchecked
         End If
         ' Setting CheckState to the value it already has raises no event. The handler is called
         ' directly so that field visibility always matches the flag.
         chkMultiples_CheckStateChanged(chkMultiples, New EventArgs())
 
         If m_fPolygon Then
-            chkPolygon.CheckState = 1
+            chkPolygon.CheckState = CheckState.Checked
         Else
-            chkPolygon.CheckState = 0
+            chkPolygon.CheckState = CheckState.Unchecked
         End If
         chkPolygon_CheckStateChanged(chkPolygon, New EventArgs())
 

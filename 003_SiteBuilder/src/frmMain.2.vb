@@ -204,10 +204,10 @@ Partial Friend Class frmMain
 		
 		Dim dlgAddUnit As frmAddUnit = New frmAddUnit
 		
-		Dim tm As String
-		Dim step_Renamed As Short
-		Dim NoStep As Short
-		Dim Layer As Short
+		Dim strUnitNumber As String
+		Dim nStep As Short
+		Dim nLeft As Short
+		Dim nTop As Short
 		Dim nAngle As Double
 		Dim lWidth As Short
 		Dim lHeight As Short
@@ -225,14 +225,14 @@ Partial Friend Class frmMain
         ' sets Tag therefore counts as cancelled and adds nothing.
         If CBool(frmAddUnit.DefInstance.Tag) = False Then frmAddUnit.DefInstance.Close() : Exit Sub
 		' Retireve values entered in dialog
-        tm = frmAddUnit.DefInstance.txtUnitNumber.Text
+        strUnitNumber = frmAddUnit.DefInstance.txtUnitNumber.Text
         ' Val reads only the leading number and gives 0 for empty text, so "5 ft" yields 5.
-        step_Renamed = Val(frmAddUnit.DefInstance.txtStep.Text)
+        nStep = Val(frmAddUnit.DefInstance.txtStep.Text)
         nAngle = Val(frmAddUnit.DefInstance.txtRotation.Text)
-        ' Sizes are scaled by ten into Shorts; for example, "12.5" becomes 125. An entry above
-        ' 3276.7 does not fit in a Short and raises an overflow error.
-        lWidth = Val(frmAddUnit.DefInstance.txtWidth.Text) * 10
-        lHeight = Val(frmAddUnit.DefInstance.txtHeight.Text) * 10
+        ' Sizes in feet are scaled by the ten drawing units a foot into Shorts; for example, "12.5"
+        ' becomes 125. An entry above 3276.7 does not fit in a Short and raises an overflow error.
+        lWidth = Val(frmAddUnit.DefInstance.txtWidth.Text) * miQuadaTraUnitsPerFoot
+        lHeight = Val(frmAddUnit.DefInstance.txtHeight.Text) * miQuadaTraUnitsPerFoot
         ' LCase makes the match case-insensitive. Any text other than horizontal or vertical gives
         ' orientation 0.
         TextOrientation = LCase(frmAddUnit.DefInstance.cboTextOrientation.Text)
@@ -250,15 +250,15 @@ Partial Friend Class frmMain
         If frmAddUnit.DefInstance.PolygonUnits = False Or (nSides <> 3 And nSides <= 4) Then
             nSides = 4 'Rectangle
         End If
-		NoStep = 0
-		Layer = 0
+		nLeft = 0
+		nTop = 0
         ' The batch call is used only in multiple mode with more than one unit. A count of 0 or 1
         ' falls back to a single add.
         If frmAddUnit.DefInstance.MultipleUnits = True And nNumUnits > 1 Then
             ' Add unit
-            ok = Routines.quadaTra.PrireBexs.AddUnitsFromClient(tm, NoStep, Layer, lWidth, lHeight, nAngle, nNumUnits, step_Renamed)
+            ok = Routines.quadaTra.PrireBexs.AddUnitsFromClient(strUnitNumber, nLeft, nTop, lWidth, lHeight, nAngle, nNumUnits, nStep)
         Else
-            ok = Routines.quadaTra.PrireBexs.AddUnitFromClient(tm, NoStep, Layer, lWidth, lHeight, nAngle, False)
+            ok = Routines.quadaTra.PrireBexs.AddUnitFromClient(strUnitNumber, nLeft, nTop, lWidth, lHeight, nAngle, False)
         End If
 
         ' Set text orientation

@@ -103,7 +103,7 @@ Cancel_Click:
 Cancel_Click: 
 	End Sub
 
-	Private Sub tvwTemplates_KeyPressEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles tvwTemplates.KeyDown
+	Private Sub tvwTemplates_KeyDownEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles tvwTemplates.KeyDown
 		' Escape ends a drag in either phase: while the drag image handle is set, or once
 		' m_dragging has been set by BeginDrag. Both halves of the teardown run so the globals
 		' return to their idle state.
@@ -643,10 +643,8 @@ ErrHandler:
 	End Sub
 	
 	Private Sub tbtnPanLeft_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbtnPanLeft.Click
-		Dim itemp As quadaTraRoutines.QuadaTraDirections
-		itemp = quadaTraRoutines.QuadaTraDirections.idLeft
 		' Panning goes through quadaTraRoutines.Pan with the left direction value, rather than
 		' acting on the control directly.
-		quadaTraRoutines.Pan(itemp)
+		quadaTraRoutines.Pan(quadaTraRoutines.QuadaTraDirections.idLeft)
 	End Sub
 End Class
