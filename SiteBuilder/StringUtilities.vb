@@ -99,8 +99,8 @@ Friend Module StringUtilities
         Dim LetterCounter As Short
         Dim TotalFields As Short
         Dim StringToReturn As Object
-        ' Zero is binary comparison, so separators are matched case-sensitively.
-        Dim Compare As Integer = 0
+        ' Binary comparison, so separators are matched case-sensitively.
+        Dim Compare As Integer = CompareMethod.Binary
         Dim TempStrings As Object
         Dim Counter As Short
         Dim LastCounter As Short
@@ -154,7 +154,7 @@ Friend Module StringUtilities
         Dim LetterCounter As Short
         Dim TotalFields As Short
         Dim StringToReturn As Object
-        Dim Compare As Integer = 0
+        Dim Compare As Integer = CompareMethod.Binary
         Dim TempStrings() As Object
         Dim Counter As Short
 
@@ -218,7 +218,7 @@ Friend Module StringUtilities
         Dim LetterCounter As Short
         Dim TotalFields As Short
         Dim StringToReturn As Object
-        Dim Compare As Integer = 0
+        Dim Compare As Integer = CompareMethod.Binary
         Dim TempStrings() As Object
         Dim Counter As Short
 
@@ -278,7 +278,7 @@ Friend Module StringUtilities
         Dim TempCounter As Integer
 
         Dim Counter As Short
-        Dim Compare As Integer = 0
+        Dim Compare As Integer = CompareMethod.Binary
         Dim Total As Short
 
         If Len(FullString) = 0 Then
@@ -306,7 +306,7 @@ Friend Module StringUtilities
 
         Dim TempString As Object
         Dim TotalFields As Short
-        Dim Compare As Integer = 0
+        Dim Compare As Integer = CompareMethod.Binary
         Dim StringNum As Short
         Dim StringCount As Short
         Dim CharNum As Short

@@ -26,7 +26,7 @@ Friend Class frmOptions
 	''' Settings store used by both Load and Apply. OK and Cancel set it to Nothing, which is why
 	''' Load checks for Nothing and recreates it.
 	''' </summary>
-	Private FalconINI As New clsIniFile
+	Private SettingsINI As New clsIniFile
 	
 	'*************************************************
 	'Project:           Site Builder
@@ -123,13 +123,13 @@ Friend Class frmOptions
     Private Sub frmOptions_Load (ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         tabOptions.SelectedIndex = 0
         Me.Icon = My.Resources.SiteBuilder
-        If IsNothing(FalconINI) Then
-            FalconINI = New clsIniFile
+        If IsNothing(SettingsINI) Then
+            SettingsINI = New clsIniFile
         End If
         ' Set before any Get call, since every read below goes through this object.
-        FalconINI.UseWinINI = False
+        SettingsINI.UseWinINI = False
         'load settings
-        With FalconINI
+        With SettingsINI
             .SectionName = "General"
             ' With Option Strict Off, the stored integer converts straight to CheckState: 0 is
             ' unchecked, 1 is checked and 2 is indeterminate.
@@ -178,7 +178,7 @@ Friend Class frmOptions
     ''' </summary>
     Private Sub cmdApply_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdApply.Click
         'write the INI
-        With FalconINI
+        With SettingsINI
             'General
             .SectionName = "General"
             .PutString("LayoutExtension", txtLayoutExtension.Text)
@@ -212,7 +212,7 @@ Friend Class frmOptions
     Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
         ' Nothing has been written, so closing here drops every edit. The Escape key reaches this
         ' button as well, because it is the form's CancelButton.
-        FalconINI = Nothing
+        SettingsINI = Nothing
         Me.Close()
     End Sub
 
@@ -220,7 +220,7 @@ Friend Class frmOptions
         ' The order matters: settings are written before the store is released and the form
         ' closes.
         Call cmdApply_Click(Me.cmdApply, New System.EventArgs())
-        FalconINI = Nothing
+        SettingsINI = Nothing
         Me.Close()
     End Sub
 
