@@ -61,7 +61,7 @@ Public Class AlarmEvent
         Try
             ' Unit and area lookups are skipped for ids of 0 or less, so an event without those
             ' keys shows "N/A" and never calls the lookup.
-            If m_unitId > 0 Then '//-V109
+            If m_unitId > 0 Then
                 unitName = g_SgUnits.GetUnit(m_unitId)
             Else
                 unitName = "N/A"
@@ -70,7 +70,7 @@ Public Class AlarmEvent
         End Try
 
         Try
-            If m_accessAreaId > 0 Then '//-V109
+            If m_accessAreaId > 0 Then
                 areaName = g_SgAreas.GetArea(m_accessAreaId)
             Else
                 areaName = "N/A"
